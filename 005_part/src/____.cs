@@ -1,0 +1,373 @@
+using System.Resources;
+using System.Runtime.CompilerServices;
+using System.Windows.Forms;
+
+namespace 滚动条滑块 {
+	public partial class 滑块按钮 : Form系统按钮样式.滚动条滑块 {
+		/// <summary>
+		/// Picks which axis drags and clamps; with None, mouse moves and position updates do
+		/// nothing.
+		/// </summary>
+		private 滑块按钮.HorzOrVert HorzOrVert拖动;
+
+		private 滑块按钮.拖动方向ChangedEventHandler 拖动方向ChangedEvent;
+
+		/// <summary>
+		/// Reserved length of each arrow button in pixels, defaulting to 25.
+		/// </summary>
+		private int arrowBtnSize;
+
+		private 滑块按钮.滚动条箭头尺寸ChangedEventHandler 滚动条箭头尺寸ChangedEvent;
+
+		/// <summary>
+		/// Screen coordinate of the pointer at the last handled event, so each move applies only
+		/// the newest delta.
+		/// </summary>
+		private int bp;
+
+		/// <summary>
+		/// Thumb position when the left button went down, reported unchanged until the next press.
+		/// </summary>
+		private int DownPos;
+
+		private int NowPos;
+
+		private 滑块按钮.滑块被拖动EventHandler 滑块被拖动Event;
+
+		private 滑块按钮.拖动结束EventHandler 拖动结束Event;
+
+		private 滑块按钮.拖动EventHandler 拖动Event;
+
+		private void 滑块按钮_MouseDown(object sender, MouseEventArgs e)
+		{
+			bool flag = e.Button == MouseButtons.Left;
+			if (flag)
+			{
+				bool flag2 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直;
+				if (flag2)
+				{
+					// Screen coordinates keep the delta steady, because the control moves under
+					// the pointer.
+					this.bp = Control.MousePosition.Y;
+					this.DownPos = this.Top;
+				}
+				else
+				{
+					this.bp = Control.MousePosition.X;
+					this.DownPos = this.Left;
+				}
+			}
+		}
+
+		private void 滑块按钮_MouseMove(object sender, MouseEventArgs e)
+		{
+			bool flag = e.Button == MouseButtons.Left;
+			if (flag)
+			{
+				bool flag2 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直;
+				if (flag2)
+				{
+					int num = this.Top;
+					int y = Control.MousePosition.Y;
+					int num2 = this.Top最小值();
+					int num3 = this.Top最大值();
+					// Positive when the pointer moved up. Subtracting it from Top moves the thumb
+					// with the pointer.
+					int num4 = checked(this.bp - y);
+					this.bp = y;
+					bool flag3 = num4 < 0;
+					if (flag3)
+					{
+						int num5 = checked(this.Top - num4);
+						bool flag4 = num5 > num3;
+						if (flag4)
+						{
+							num5 = num3;
+						}
+						// Moving down is clamped only against the maximum, and moving up only
+						// against the minimum.
+						this.Top = num5;
+					}
+					else
+					{
+						bool flag5 = num4 > 0;
+						if (flag5)
+						{
+							int num5 = checked(this.Top - num4);
+							bool flag6 = num5 < num2;
+							if (flag6)
+							{
+								num5 = num2;
+							}
+							this.Top = num5;
+						}
+					}
+					int num6 = this.Top;
+					bool flag7 = num != num6;
+					if (flag7)
+					{
+						// Reports the change that actually happened after clamping, as old minus
+						// new. For example, Top 40 to 55 reports -15, so a positive value means up
+						// or left.
+						this.拖动Event?.Invoke(this, checked(num - num6));
+					}
+					this.NowPos = this.Top;
+					// Raised on every move while the thumb is away from its press position, even
+					// if this step was clamped to zero.
+					bool flag8 = this.NowPos != this.DownPos;
+					if (flag8)
+					{
+						this.滑块被拖动Event?.Invoke(this, this.DownPos, this.NowPos);
+					}
+				}
+				else
+				{
+					bool flag9 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平;
+					if (flag9)
+					{
+						int num7 = this.Left;
+						int x = Control.MousePosition.X;
+						int num8 = this.Left最小值();
+						int num9 = this.Left最大值();
+						int num10 = checked(this.bp - x);
+						this.bp = x;
+						bool flag10 = num10 < 0;
+						if (flag10)
+						{
+							int num11 = checked(this.Left - num10);
+							bool flag11 = num11 > num9;
+							if (flag11)
+							{
+								num11 = num9;
+							}
+							this.Left = num11;
+						}
+						else
+						{
+							bool flag12 = num10 > 0;
+							if (flag12)
+							{
+								int num11 = checked(this.Left - num10);
+								bool flag13 = num11 < num8;
+								if (flag13)
+								{
+									num11 = num8;
+								}
+								this.Left = num11;
+							}
+						}
+						int num12 = this.Left;
+						bool flag14 = num7 != num12;
+						if (flag14)
+						{
+							this.拖动Event?.Invoke(this, checked(num7 - num12));
+						}
+						this.NowPos = this.Left;
+						bool flag15 = this.NowPos != this.DownPos;
+						if (flag15)
+						{
+							this.滑块被拖动Event?.Invoke(this, this.DownPos, this.NowPos);
+						}
+					}
+				}
+			}
+		}
+
+		private void 滑块按钮_MouseUp(object sender, MouseEventArgs e)
+		{
+			// Fires on any button's release, even with no move, and reports the press position
+			// against the current one.
+			bool flag = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直;
+			if (flag)
+			{
+				this.拖动结束Event?.Invoke(this, this.DownPos, this.Top);
+			}
+			else
+			{
+				bool flag2 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平;
+				if (flag2)
+				{
+					this.拖动结束Event?.Invoke(this, this.DownPos, this.Left);
+				}
+			}
+		}
+
+		public void 更新滑块(int 位置)
+		{
+			int num = 位置;
+			bool flag = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直;
+			if (flag)
+			{
+				int num2 = this.Top最大值();
+				// The maximum is tested first. If the parent is too small, the maximum falls below
+				// the minimum and wins.
+				bool flag2 = num > num2;
+				if (flag2)
+				{
+					num = num2;
+				}
+				else
+				{
+					bool flag3 = num < this.Top最小值();
+					if (flag3)
+					{
+						num = this.Top最小值();
+					}
+				}
+				this.Top = num;
+			}
+			else
+			{
+				bool flag4 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平;
+				if (flag4)
+				{
+					int num3 = this.Left最大值();
+					bool flag5 = num > num3;
+					if (flag5)
+					{
+						num = num3;
+					}
+					else
+					{
+						bool flag6 = num < this.Left最小值();
+						if (flag6)
+						{
+							num = this.Left最小值();
+						}
+					}
+					this.Left = num;
+				}
+			}
+		}
+
+		/// <summary>
+		/// Needs Parent set. Example: parent height 200, arrow 25, thumb 115 gives 60, so Top stays
+		/// in 25..60.
+		/// </summary>
+		public int Top最大值()
+		{
+			return checked(this.Parent.ClientRectangle.Height - this.arrowBtnSize - base.ClientRectangle.Height);
+		}
+
+		public int Top最小值()
+		{
+			return this.arrowBtnSize;
+		}
+
+		public int Left最大值()
+		{
+			return checked(this.Parent.ClientRectangle.Width - this.arrowBtnSize - base.ClientRectangle.Width);
+		}
+
+		public int Left最小值()
+		{
+			return this.arrowBtnSize;
+		}
+
+		public 滑块按钮()
+		{
+			base.MouseDown += this.滑块按钮_MouseDown;
+			base.MouseMove += this.滑块按钮_MouseMove;
+			base.MouseUp += this.滑块按钮_MouseUp;
+			this.HorzOrVert拖动 = 滑块按钮.HorzOrVert.垂直;
+			// Set before InitializeComponent, so the default size is in place before layout runs.
+			this.arrowBtnSize = 25;
+			this.InitializeComponent();
+			this.Dock = DockStyle.None;
+		}
+
+		public event 滑块按钮.拖动方向ChangedEventHandler 拖动方向Changed {
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			add {
+				this.拖动方向ChangedEvent += value;
+			}
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			remove {
+				this.拖动方向ChangedEvent -= value;
+			}
+		}
+
+		public 滑块按钮.HorzOrVert 拖动方向 {
+			get {
+				return this.HorzOrVert拖动;
+			}
+			set {
+				this.HorzOrVert拖动 = value;
+				// Fires even when the value is unchanged. The thumb is not re-clamped to the new
+				// axis.
+				this.拖动方向ChangedEvent?.Invoke(this);
+			}
+		}
+
+		public event 滑块按钮.滚动条箭头尺寸ChangedEventHandler 滚动条箭头尺寸Changed {
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			add {
+				this.滚动条箭头尺寸ChangedEvent += value;
+			}
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			remove {
+				this.滚动条箭头尺寸ChangedEvent -= value;
+			}
+		}
+
+		public int 滚动条箭头尺寸 {
+			get {
+				return this.arrowBtnSize;
+			}
+			set {
+				// The thumb is not moved here, so callers may need to call 更新滑块 to re-clamp it.
+				this.arrowBtnSize = value;
+				this.滚动条箭头尺寸ChangedEvent?.Invoke(this);
+			}
+		}
+
+		public event 滑块按钮.滑块被拖动EventHandler 滑块被拖动 {
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			add {
+				this.滑块被拖动Event += value;
+			}
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			remove {
+				this.滑块被拖动Event -= value;
+			}
+		}
+
+		public event 滑块按钮.拖动结束EventHandler 拖动结束 {
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			add {
+				this.拖动结束Event += value;
+			}
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			remove {
+				this.拖动结束Event -= value;
+			}
+		}
+
+		public event 滑块按钮.拖动EventHandler 拖动 {
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			add {
+				this.拖动Event += value;
+			}
+			[MethodImpl(MethodImplOptions.Synchronized)]
+			remove {
+				this.拖动Event -= value;
+			}
+		}
+
+		public enum HorzOrVert {
+			垂直,
+			水平,
+			None
+		}
+
+		public delegate void 拖动EventHandler(object sender, int 拖动距离);
+
+		public delegate void 拖动方向ChangedEventHandler(object sender);
+
+		public delegate void 拖动结束EventHandler(object sender, int start位置, int end位置);
+
+		public delegate void 滑块被拖动EventHandler(object sender, int MouseDownValue, int MouseNowValue);
+
+		public delegate void 滚动条箭头尺寸ChangedEventHandler(object sender);
+	}
+}

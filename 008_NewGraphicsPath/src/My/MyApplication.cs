@@ -1,0 +1,13 @@
+namespace NewGraphicsPath.My {
+    using Microsoft.VisualBasic.ApplicationServices;
+    using System.CodeDom.Compiler;
+    using System.ComponentModel;
+    
+    
+    [EditorBrowsable(EditorBrowsableState.Never)]
+    [GeneratedCode("MyTemplate", "8.0.0.0")]
+    internal class MyApplication : ApplicationBase {
+        public MyApplication() {
+        }
+    }
+}
