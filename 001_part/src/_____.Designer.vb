@@ -23,8 +23,8 @@ Partial Class 水平滚动条
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.滑块 = New 滚动条滑块.滑块按钮()
-        Me.减 = New 滚动条按钮.Left箭头()
-        Me.加 = New 滚动条按钮.Right箭头()
+        Me.减 = New Form系统按钮样式.滚动条箭头按钮()
+        Me.加 = New Form系统按钮样式.滚动条箭头按钮()
         Me.SuspendLayout()
         '
         '滑块
@@ -124,8 +124,8 @@ Partial Class 水平滚动条
 
     End Sub
 
-    Public WithEvents 减 As 滚动条按钮.Left箭头
-    Public WithEvents 加 As 滚动条按钮.Right箭头
+    Public WithEvents 减 As Form系统按钮样式.滚动条箭头按钮
+    Public WithEvents 加 As Form系统按钮样式.滚动条箭头按钮
     Public WithEvents 滑块 As 滚动条滑块.滑块按钮
 
 End Class

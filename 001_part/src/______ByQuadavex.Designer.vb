@@ -24,8 +24,8 @@ Partial Class 垂直滚动条
 	'Windows 窗体设计器所必需的
 	Private components As System.ComponentModel.IContainer
 
-    Public WithEvents 减 As 滚动条按钮.Up箭头
-	Public WithEvents 加 As 滚动条按钮.Down箭头
+    Public WithEvents 减 As Form系统按钮样式.滚动条箭头按钮
+	Public WithEvents 加 As Form系统按钮样式.滚动条箭头按钮
     Public WithEvents 滑块 As 滚动条滑块.滑块按钮
 
 	'注意: 以下过程是 Windows 窗体设计器所必需的
@@ -34,8 +34,8 @@ Partial Class 垂直滚动条
 	<DebuggerStepThrough()> _
 	Private Sub InitializeComponent()
 		Me.滑块 = New 滚动条滑块.滑块按钮
-		Me.减 = New 滚动条按钮.Up箭头
-		Me.加 = New 滚动条按钮.Down箭头
+		Me.减 = New Form系统按钮样式.滚动条箭头按钮
+		Me.加 = New Form系统按钮样式.滚动条箭头按钮
 		Me.SuspendLayout()
 		'
 		'滑块
@@ -62,7 +62,7 @@ Partial Class 垂直滚动条
 		Me.滑块.TabIndex = 2
 		Me.滑块.使用定时器 = False
 		Me.滑块.加速度 = CType(7, Byte)
-		Me.滑块.拖动方向 = 滚动条滑块.滑块按钮.HorzOrVert.vertical
+		Me.滑块.拖动方向 = 滚动条滑块.滑块按钮.HorzOrVert.垂直
 		Me.滑块.滚动条箭头尺寸 = 15
 		Me.滑块.阴影颜色 = System.Drawing.Color.Empty
 		'

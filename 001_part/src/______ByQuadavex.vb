@@ -278,9 +278,11 @@ Public Class 垂直滚动条
 		' ends.
 		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, 滑块.Left, 滑块.Top)
 
+		tmpBmp = Nothing
 		减.makeFace(tmpBmp)
 		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, rctBCR.Left, rctBCR.Top)
 
+		tmpBmp = Nothing
 		加.makeFace(tmpBmp)
 		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, rctBCR.Left, rctBCR.Bottom - 加.Height)
 

@@ -3,7 +3,7 @@ using System.Linq;
 using System.Drawing;
 using System.Drawing.Drawing2D;
 using Microsoft.VisualBasic;
-using TaldaNix;
+using AIPGroup;
 using RoundRectRegion;
 
 
@@ -12,7 +12,7 @@ namespace DrawBorderOfControl
 	/// <summary>
 	///  画指定控件的边框的类，这些边框包括 单色直角矩形边框、单色圆角矩形边框、渐变直角矩形（双线）边框、渐变圆角矩形（双线）边框。
 	/// </summary>
-	public partial class BorderOfControl : TaldaNix.AICodes
+	public partial class BorderOfControl : AIPGroup.AICodes
 	{
 		public static double pi = Math.PI;
 

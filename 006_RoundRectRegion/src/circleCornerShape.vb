@@ -7,7 +7,7 @@ Imports System.Windows.Forms
 ''' methods ignore digits.
 ''' </summary>
 Public Class circleCornerShape
-    Inherits TaldaNix.AICodes
+    Inherits AIPGroup.AICodes
 
 #Region "圆角化控件算法"
     ''' <summary>
