@@ -21,7 +21,9 @@ namespace 按钮背景图函数库
 		public static void FlipV(ref Bitmap bmp)
 		{
 			if( !Information.IsNothing(bmp) ) {
-				// Rotating 180 and then flipping X equals a plain vertical flip.
+				// Rotating 180 and then flipping X equals a plain vertical flip. Each flip works on a
+				// copy: libgdiplus ignores RotateFlip on a bitmap that a Graphics has drawn on.
+				bmp = (Bitmap)bmp.Clone();
 				bmp.RotateFlip(RotateFlipType.Rotate180FlipX);
 			}
 		}
@@ -29,6 +31,7 @@ namespace 按钮背景图函数库
 		public static void FlipH(ref Bitmap bmp)
 		{
 			if( !Information.IsNothing(bmp) ) {
+				bmp = (Bitmap)bmp.Clone();
 				bmp.RotateFlip(RotateFlipType.RotateNoneFlipX);
 			}
 		}
@@ -36,6 +39,7 @@ namespace 按钮背景图函数库
 		public static void Flip90(ref Bitmap bmp)
 		{
 			if( !Information.IsNothing(bmp) ) {
+				bmp = (Bitmap)bmp.Clone();
 				bmp.RotateFlip(RotateFlipType.Rotate90FlipNone);
 			}
 		}
@@ -202,7 +206,9 @@ namespace 按钮背景图函数库
 			Rectangle rect = new Rectangle(0, 0, 1, Height);
 
 			b = new Bitmap(1, Height);
-			brush = new LinearGradientBrush(rect, ColorStart, ColorEnd, LinearGradientMode.Vertical);
+			// From the top to the bottom edge of rect, as LinearGradientMode.Vertical; libgdiplus
+			// scales that mode's angle to a narrow rect and stops half-way.
+			brush = new LinearGradientBrush(new Point(0, 0), new Point(0, Height), ColorStart, ColorEnd);
 			g = Graphics.FromImage(b);
 			g.FillRectangle(brush, new Rectangle(0, 0, 1, Height));
 			g = null;

@@ -611,7 +611,10 @@ Public Class circleCornerShape
     ''' </summary>
     Public Shared Function roundRectRGN(ByVal rct As Rectangle, Optional ByVal radius As Integer = 8, Optional ByVal showWhich As String = "ABCD") As Region
         '作用： 作用区域与 RectangleOfCircle 相同， showWhich 默认像素大小为radius*radius个像素
-        Dim resultRegion As Region = New Region(rct) '这个矩形区域表示 将要被 更改为实际的 区域
+        ' Built from a path: libgdiplus gets Xor wrong on a region made from a rectangle.
+        Dim rctPath As New Drawing2D.GraphicsPath()
+        rctPath.AddRectangle(rct)
+        Dim resultRegion As Region = New Region(rctPath) '这个矩形区域表示 将要被 更改为实际的 区域
         ' For each chosen corner, the radius × radius square is Xor-ed out of rct. Then the
         ' ellipseRegion result for the 2 * radius square that RectangleOfCircle gives around the
         ' square's inner corner is unioned back. That square touches both outer edges of rct.
@@ -684,7 +687,9 @@ Public Class circleCornerShape
         ' Xor with a square lying inside rct removes that square. Where two squares overlap
         ' (radius above half the width or height), the shared part is toggled twice and comes
         ' back.
-        Dim resultRegion As Region = New Region(rct) '这个矩形区域表示 将要被 更改为实际的 区域
+        Dim rctPath As New Drawing2D.GraphicsPath()
+        rctPath.AddRectangle(rct)
+        Dim resultRegion As Region = New Region(rctPath) '这个矩形区域表示 将要被 更改为实际的 区域
         If showWhich.Contains("5") Then
             resultRegion.Xor(New RectangleF(rct.Left, rct.Top, radius, radius))
         End If
