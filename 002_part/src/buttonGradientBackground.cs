@@ -203,11 +203,10 @@ namespace 按钮背景图函数库
 			Bitmap b;
 			LinearGradientBrush brush;
 			Graphics g;
-			Rectangle rect = new Rectangle(0, 0, 1, Height);
 
 			b = new Bitmap(1, Height);
-			// From the top to the bottom edge of rect, as LinearGradientMode.Vertical; libgdiplus
-			// scales that mode's angle to a narrow rect and stops half-way.
+			// From the top to the bottom edge, as LinearGradientMode.Vertical does; libgdiplus
+			// scales that mode's angle to a narrow rectangle and stops half-way.
 			brush = new LinearGradientBrush(new Point(0, 0), new Point(0, Height), ColorStart, ColorEnd);
 			g = Graphics.FromImage(b);
 			g.FillRectangle(brush, new Rectangle(0, 0, 1, Height));
