@@ -5,42 +5,32 @@ Public Class ScrollbarMenuTests
     <Fact>
     Public Sub HorzMenuItemsScroll()
         Dim bar As New 变速滚动条.HorzScrollbar()
-        Dim menu = bar.右键菜单
         Raise(bar, "OnMouseDown", Mouse(70, 5, MouseButtons.Right))
-        ClickItem(menu, "scrollTo")
-        Assert.Equal(41, bar.第几列)
-        ClickItem(menu, "pageLeft")
-        Assert.Equal(22, bar.第几列)
-        ClickItem(menu, "pageRight")
-        ClickItem(menu, "scrollRight")
-        Assert.Equal(42, bar.第几列)
-        ClickItem(menu, "scrollLeft")
-        Assert.Equal(41, bar.第几列)
-        ClickItem(menu, "scrollToRight")
-        Assert.Equal(82, bar.第几列)
-        ClickItem(menu, "scrollToLeft")
-        Assert.Equal(0, bar.第几列)
+        Assert.Equal(Reached, ValuesAfter(bar.右键菜单, Function() bar.第几列,
+            "scrollTo", "pageLeft", "pageRight", "scrollRight", "scrollLeft", "scrollToRight", "scrollToLeft"))
     End Sub
 
     <Fact>
     Public Sub VertMenuItemsScroll()
         Dim bar As New 变速滚动条.VertScrollbar()
-        Dim menu = bar.右键菜单
         Raise(bar, "OnMouseDown", Mouse(5, 64, MouseButtons.Right))
-        ClickItem(menu, "scrollTo")
-        Assert.Equal(41, bar.第几行)
-        ClickItem(menu, "pageUp")
-        Assert.Equal(22, bar.第几行)
-        ClickItem(menu, "pageDown")
-        ClickItem(menu, "scrollDown")
-        Assert.Equal(42, bar.第几行)
-        ClickItem(menu, "scrollUp")
-        Assert.Equal(41, bar.第几行)
-        ClickItem(menu, "scrollToBottom")
-        Assert.Equal(82, bar.第几行)
-        ClickItem(menu, "scrollToTop")
-        Assert.Equal(0, bar.第几行)
+        Assert.Equal(Reached, ValuesAfter(bar.右键菜单, Function() bar.第几行,
+            "scrollTo", "pageUp", "pageDown", "scrollDown", "scrollUp", "scrollToBottom", "scrollToTop"))
     End Sub
+
+    ''' <summary>
+    ''' From the press at column/row 41 of 82 with 19 showing: to the press, a page back and
+    ''' forth, one on and back, then both ends.
+    ''' </summary>
+    Private Const Reached As String = "41 22 41 42 41 82 0"
+
+    ''' <summary>Clicks each item in turn and lists the scrollbar's value after each.</summary>
+    Private Shared Function ValuesAfter(ByVal menu As ContextMenuStrip, ByVal value As Func(Of Integer), ByVal ParamArray items() As String) As String
+        Return String.Join(" ", items.Select(Function(item)
+                                                 ClickItem(menu, item)
+                                                 Return value()
+                                             End Function))
+    End Function
 
     <Fact>
     Public Sub MenusDoNothingBeforeTheirScrollbarIsSet()
