@@ -27,4 +27,11 @@ Public Class 滚动条箭头按钮
             End If
         End Set
     End Property
+    ''' <summary>
+    ''' 定时器每跳一次就是一次单击：按住箭头便一直滚动，直到松开。
+    ''' </summary>
+    Public Overrides Sub doTimer()
+        MyBase.doTimer()
+        OnClick(EventArgs.Empty)
+    End Sub
 End Class

@@ -45,6 +45,15 @@ Public Class HorzScrollbarTests
     End Sub
 
     <Fact>
+    Public Sub HeldArrowRepeatsTheClickUntilTheEndThenItsTimerStops()
+        bar.第几列 = 79
+        Raise(bar.加, "OnMouseDown", Mouse())
+        PumpUntil(Function() Not bar.加.Timer.Enabled)
+        Assert.Equal("79>80 80>81 81>82", String.Join(" ", moves))
+        Assert.False(bar.加.Timer.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub DraggingTheThumbSetsTheColumnAndItsEndsGiveExactlyZeroAndAll()
         Drag(bar.滑块, New Point(200, 200), New Point(230, 200))
         Assert.Equal(44, bar.滑块.Left)
