@@ -605,16 +605,23 @@ Public Class circleCornerShape
         Return resultRect
     End Function
 
+    ''' <summary>
+    ''' The region of rct, built from a path: libgdiplus gets Xor wrong on a region made from a
+    ''' rectangle.
+    ''' </summary>
+    Private Shared Function rectPathRegion(ByVal rct As RectangleF) As Region
+        Dim rctPath As New Drawing2D.GraphicsPath()
+        rctPath.AddRectangle(rct)
+        Return New Region(rctPath)
+    End Function
+
 
     ''' <summary>
     ''' [已弃用]用一个矩形和确定的默认圆角半径创建区域。 分角独立的圆角矩形区域。在XP以上的版本中自动锐化效果不好。
     ''' </summary>
     Public Shared Function roundRectRGN(ByVal rct As Rectangle, Optional ByVal radius As Integer = 8, Optional ByVal showWhich As String = "ABCD") As Region
         '作用： 作用区域与 RectangleOfCircle 相同， showWhich 默认像素大小为radius*radius个像素
-        ' Built from a path: libgdiplus gets Xor wrong on a region made from a rectangle.
-        Dim rctPath As New Drawing2D.GraphicsPath()
-        rctPath.AddRectangle(rct)
-        Dim resultRegion As Region = New Region(rctPath) '这个矩形区域表示 将要被 更改为实际的 区域
+        Dim resultRegion As Region = rectPathRegion(rct) '这个矩形区域表示 将要被 更改为实际的 区域
         ' For each chosen corner, the radius × radius square is Xor-ed out of rct. Then the
         ' ellipseRegion result for the 2 * radius square that RectangleOfCircle gives around the
         ' square's inner corner is unioned back. That square touches both outer edges of rct.
@@ -687,9 +694,7 @@ Public Class circleCornerShape
         ' Xor with a square lying inside rct removes that square. Where two squares overlap
         ' (radius above half the width or height), the shared part is toggled twice and comes
         ' back.
-        Dim rctPath As New Drawing2D.GraphicsPath()
-        rctPath.AddRectangle(rct)
-        Dim resultRegion As Region = New Region(rctPath) '这个矩形区域表示 将要被 更改为实际的 区域
+        Dim resultRegion As Region = rectPathRegion(rct) '这个矩形区域表示 将要被 更改为实际的 区域
         If showWhich.Contains("5") Then
             resultRegion.Xor(New RectangleF(rct.Left, rct.Top, radius, radius))
         End If
