@@ -25,6 +25,7 @@ namespace DrawBorderOfControl
 		{
 			Pen pen = new Pen(color);
 			Canvas.DrawLine(pen, p1, p2);
+			pen.Dispose();
 		}
 
 		public static void drawPolyline(Color color, ref Graphics Canvas, Point[] p)
@@ -41,7 +42,8 @@ namespace DrawBorderOfControl
 			{
 				// The ellipse is given by its bounding box, so the box starts at o minus radius,
 				// with width and height equal to the diameter.
-				Canvas.DrawEllipse(new Pen(color), o.X - radius, o.Y - radius, radius * 2, radius * 2);
+				using (Pen pen = new Pen(color))
+					Canvas.DrawEllipse(pen, o.X - radius, o.Y - radius, radius * 2, radius * 2);
 			}
 		}
 		#endregion draw Line
@@ -311,8 +313,8 @@ namespace DrawBorderOfControl
 
 					// t1[0] is the arc end on the x axis and Q1.Last() the end on the y axis.
 					// These become the endpoints the straight sides connect to.
-					Canvas.DrawLines(new Pen(Color1), t1);
-					Canvas.DrawLines(new Pen(Color1), Q1);
+					using (Pen pen = new Pen(Color1)) Canvas.DrawLines(pen, t1);
+					using (Pen pen = new Pen(Color1)) Canvas.DrawLines(pen, Q1);
 				}
 				else
 				{
@@ -332,11 +334,11 @@ namespace DrawBorderOfControl
 					p4 = t1[0];
 					p5 = Q1.Last();
 
-					Canvas.DrawLines(new Pen(Color1), t1);
+					using (Pen pen = new Pen(Color1)) Canvas.DrawLines(pen, t1);
 					// At the bottom-left and top-right corners the two halves take different
 					// colours. The colour changes midway round the arc, matching the top-left /
 					// bottom-right colour split.
-					Canvas.DrawLines(new Pen(Color2), Q1);
+					using (Pen pen = new Pen(Color2)) Canvas.DrawLines(pen, Q1);
 				}
 				else
 				{
@@ -355,8 +357,8 @@ namespace DrawBorderOfControl
 					p3 = t1[0];
 					p6 = Q1.Last();
 
-					Canvas.DrawLines(new Pen(Color2), t1);
-					Canvas.DrawLines(new Pen(Color2), Q1);
+					using (Pen pen = new Pen(Color2)) Canvas.DrawLines(pen, t1);
+					using (Pen pen = new Pen(Color2)) Canvas.DrawLines(pen, Q1);
 				}
 				else
 				{
@@ -374,8 +376,8 @@ namespace DrawBorderOfControl
 					p7 = t1[0];
 					p8 = Q1.Last();
 
-					Canvas.DrawLines(new Pen(Color2), t1);
-					Canvas.DrawLines(new Pen(Color1), Q1);
+					using (Pen pen = new Pen(Color2)) Canvas.DrawLines(pen, t1);
+					using (Pen pen = new Pen(Color1)) Canvas.DrawLines(pen, Q1);
 				}
 				else
 				{
@@ -444,7 +446,7 @@ namespace DrawBorderOfControl
 			// The whole outline is drawn in Color1 first. The lower-right part is then redrawn
 			// over it in Color2.
 			Point[] points = pointFToPoint(circleCornerShape.arrayListToPoints(circleCornerShape.TheRCPoints(P1, P2, radius, visible)));
-			Canvas.DrawPolygon(new Pen(Color1), points);
+			using (Pen pen = new Pen(Color1)) Canvas.DrawPolygon(pen, points);
 
 			// This triangle runs from the bottom-left corner, past the bottom-right by one pixel,
 			// to the top-right corner, so clipping to it keeps only the bottom and right half.
@@ -454,7 +456,7 @@ namespace DrawBorderOfControl
 			graphicsPath.AddPolygon(polygon);
 
 			Canvas.SetClip(graphicsPath);
-			Canvas.DrawPolygon(new Pen(Color2), points);
+			using (Pen pen = new Pen(Color2)) Canvas.DrawPolygon(pen, points);
 			Canvas.ResetClip();
 			graphicsPath.Dispose();
 		}
@@ -485,7 +487,7 @@ namespace DrawBorderOfControl
 		/// </param>
 		public static void DrawControlSingleRoundBorder(ref Graphics Canvas, Rectangle rct, int radius, Color Color1, Color Color2, string showWhich = "ABCD")
 		{
-			string visible = showWhich.ToUpper() + "1234"; //表面上 去掉两端的锯齿
+			string visible = showWhich + "1234"; //表面上 去掉两端的锯齿
 			circleCornerShape.ABCD5678(ref visible);
 
 
@@ -519,7 +521,7 @@ namespace DrawBorderOfControl
 		/// </param>
 		public static void DrawControlDoubleRoundBorder(ref Graphics Canvas, Rectangle rct, int radius, Color Color1, Color Color2, Color Color3, Color Color4, string showWhich = "ABCD")
 		{
-			string visible = showWhich.ToUpper() + "1234"; //表面上 去掉两端的锯齿
+			string visible = showWhich + "1234"; //表面上 去掉两端的锯齿
 			circleCornerShape.ABCD5678(ref visible);
 
 
@@ -628,7 +630,7 @@ namespace DrawBorderOfControl
 			System.Drawing.Region region2 = new Region(rectPart);
 
 			region.Union(region2);
-			g.Clip = region.Clone();
+			g.Clip = region; // the setter keeps its own copy
 			region.Dispose();
 			if (region2 != null)
 				region2.Dispose();
@@ -651,12 +653,8 @@ namespace DrawBorderOfControl
 		public static void draw双色圆角矩形(ref Graphics g, Pen 画上边框和左边框的笔, Pen 画下边框和右边框的笔, Rectangle rect, int radius = 8, string showWhich = "ABCD")
 		{
 			// The caller's clip is copied before the method changes it, and put back at the end.
-			bool ClipIsNull = g.Clip == null;
-			Region clip_clone = null;
-			if (!ClipIsNull)
-			{
-				clip_clone = g.Clip.Clone(); //保留最开始的g的状态。
-			}
+			Region clip_clone = g.Clip; //保留最开始的g的状态。The getter returns a copy.
+			bool ClipIsNull = clip_clone == null;
 
 			// Order matters. The bottom/right pen is drawn first, inside the right and bottom
 			// strips. The clip is then reset, and the top/left pen is drawn inside its own clip.
@@ -677,19 +675,16 @@ namespace DrawBorderOfControl
 
 			if (!ClipIsNull)
 			{
-				g.Clip = clip_clone.Clone(); //恢复传入第一个参数前g原来的样子。1.9.5
+				g.Clip = clip_clone; //恢复传入第一个参数前g原来的样子。1.9.5
+				clip_clone.Dispose();
 			}
 
 			clip_clone = null;
 		}
 		public static void draw双线圆角矩形边框(ref Graphics g, Pen pen1, Pen pen2, Pen pen3, Pen pen4, Rectangle rect, int radius = 8, string showWhich = "ABCD")
 		{
-			bool ClipIsNull = g.Clip == null;
-			Region clip_clone = null;
-			if (!ClipIsNull)
-			{
-				clip_clone = g.Clip.Clone(); //保留最开始的g的状态。
-			}
+			Region clip_clone = g.Clip; //保留最开始的g的状态。The getter returns a copy.
+			bool ClipIsNull = clip_clone == null;
 			// The inner border sits one pixel inside the outer border. Its radius is kept at 1 or
 			// more.
 			Rectangle innerRect = new Rectangle(rect.Left + 1, rect.Top + 1, rect.Width - 2, rect.Height - 2);
@@ -706,7 +701,8 @@ namespace DrawBorderOfControl
 
 			if (!ClipIsNull)
 			{
-				g.Clip = clip_clone.Clone(); //恢复传入第一个参数前g原来的样子。1.9.5
+				g.Clip = clip_clone; //恢复传入第一个参数前g原来的样子。1.9.5
+				clip_clone.Dispose();
 			}
 
 			clip_clone = null;
@@ -756,6 +752,8 @@ namespace DrawBorderOfControl
 			Pen pen1 = new Pen(Color1, 1f);
 			Pen pen2 = new Pen(Color2, 1f);
 			draw双色圆角矩形(ref g, pen1, pen2, rect, radius, showWhich);
+			pen1.Dispose();
+			pen2.Dispose();
 		}
 
 		public static void drawDoubleEdge(ref Graphics g, Color Color1, Color Color2, Color Color3, Color Color4, Rectangle rect, int radius = 8, string showWhich = "ABCD")
@@ -766,6 +764,10 @@ namespace DrawBorderOfControl
 			Pen pen3 = new Pen(Color3, 1f);
 			Pen pen4 = new Pen(Color4, 1f);
 			draw控件边框(ref g, pen1, pen2, pen3, pen4, rect, radius, showWhich);
+			pen1.Dispose();
+			pen2.Dispose();
+			pen3.Dispose();
+			pen4.Dispose();
 		}
 
 

@@ -372,7 +372,7 @@ Public Class circleCornerShape
         Dim re As New ArrayList
         Dim pp5, pp6, pp7, pp8 As ArrayList
         Dim oo, pt As PointF
-        Dim R As Single = Radius
+        Dim R As Single = Max(2, Min(Radius, 18)) ' the radius of GetRCPoints' table
         If visible.Contains("5") Then
             oo = New PointF(A.X + R, A.Y + R)
             pp5 = GetRCPoints(Radius)
@@ -438,6 +438,7 @@ Public Class circleCornerShape
         Dim gp As New Drawing2D.GraphicsPath()
         gp.AddPolygon(arrayListToPoints(re))
         Dim rgn As New Region(gp)
+        gp.Dispose()
         Return rgn
     End Function
     ''' <summary>
@@ -710,11 +711,11 @@ Public Class circleCornerShape
         Return resultRegion
     End Function
     ''' <summary>
-    ''' Appends the digits after the letters rather than replacing them, so "ab" becomes "AB56". The
-    ''' caller's string is overwritten.
+    ''' Appends the digits after the letters rather than replacing them, so "aB" becomes "aB6": only
+    ''' upper-case letters are rounded corners. The caller's string is overwritten.
     ''' </summary>
     Public Shared Sub ABCD5678(Optional ByRef showWhich As String = "ABCD")
-        Dim showWhich2 As String = showWhich.ToUpper
+        Dim showWhich2 As String = showWhich
         If showWhich2.Contains("A") Then
             showWhich2 &= "5"
         End If

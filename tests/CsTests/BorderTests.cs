@@ -71,6 +71,9 @@ public class BorderTests
 		Assert.Equal("RRBW", Probes(20, 0, 0, 15, 38, 15, 0, 0));
 		Assert.Contains("B", Probes(20, 28, 20, 29));
 		g.Clear(Color.White);
+		DrawControlSingleRoundBorder(ref g, new Rectangle(0, 0, 39, 29), 5, Color.Red, Color.Blue, "abcd");
+		Assert.Equal("RRBBR", Edges());
+		g.Clear(Color.White);
 		DrawControlDoubleRoundBorder(ref g, new Rectangle(0, 0, 39, 29), 20, Color.Red, Color.Blue, Color.Lime, Color.Yellow);
 		Assert.Equal("RRBBW", Edges());
 		Assert.Equal("GGYY", Probes(20, 1, 1, 15, 20, 28, 38, 15));

@@ -36,9 +36,9 @@ Public Class RoundRectRegionTests
 
     <Fact>
     Public Sub ABCD5678AppendsTheDigitsOfTheLetters()
-        Dim corners = "ab"
+        Dim corners = "aB"
         ABCD5678(corners)
-        Assert.Equal("AB56", corners)
+        Assert.Equal("aB6", corners)
     End Sub
 
     ''' <summary>Whether each point, given as x, y pairs, lies in rgn.</summary>
