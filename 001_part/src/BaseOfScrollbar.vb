@@ -61,15 +61,20 @@ Public Class BaseOfScrollbar
 
         ' The pattern is drawn whenever use网纹 is on or no BackgroundImage is set.
         If use网纹Value Then
-            g.DrawImage(scrollbarBackground(width, height, 网纹Color1Value, 网纹Color2Value), newD)
+            Using 网纹 As Bitmap = scrollbarBackground(width, height, 网纹Color1Value, 网纹Color2Value)
+                g.DrawImage(网纹, newD)
+            End Using
         Else
             If Me.BackgroundImage IsNot Nothing Then
                 g.DrawImage(Me.BackgroundImage, newD)
             Else
-                g.DrawImage(scrollbarBackground(width, height, 网纹Color1Value, 网纹Color2Value), newD)
+                Using 网纹 As Bitmap = scrollbarBackground(width, height, 网纹Color1Value, 网纹Color2Value)
+                    g.DrawImage(网纹, newD)
+                End Using
             End If
         End If
 
+        g.Dispose()
         g = Nothing
         newD = Nothing
         ' The caller gets a copy, so the working bitmap can be disposed here.

@@ -216,11 +216,11 @@ Public Class 水平滚动条   '变速滚动条
         End If
 
         '保存 old
-        RaiseEvent 滚动Event(Me, djh, new跟this不等)
+        If new跟this不等 <> djh Then RaiseEvent 滚动Event(Me, djh, new跟this不等)
 
         ' Writes djh directly instead of 第几列, so updateOther does not run mid-drag and the thumb
-        ' is not snapped back to the rounded column while it moves. The event is raised before djh
-        ' changes, so handlers still see the old value.
+        ' is not snapped back to the rounded column while it moves. The event is raised only when
+        ' the column changes, before djh changes, so handlers still see the old value.
         djh = new跟this不等
 
 
@@ -239,11 +239,12 @@ Public Class 水平滚动条   '变速滚动条
         Dim 滑块长度 As Integer
         '判断滑块长度
         Dim 箭头尺寸 As Integer = 滑块.滚动条箭头尺寸
-        ' 列数 must be non-zero, because both ratios divide by it. Example: range 112, column 41 of
-        ' 82 gives Left 14 + 56 = 70, and 显示几列 19 gives length 26.
-        Dim 滑块新位置 As Integer = 箭头尺寸 + 可滚动范围 * (第几列 / 列数)
+        ' Example: range 112, column 41 of 82 gives Left 14 + 56 = 70, and 显示几列 19 gives length
+        ' 26. With no columns the thumb stays at the left end and nothing is divided by 列数.
+        Dim 滑块新位置 As Integer = 箭头尺寸
+        If 列数 <> 0 Then 滑块新位置 = 箭头尺寸 + 可滚动范围 * (第几列 / 列数)
 
-        滑块长度 = 可滚动范围 * (显示几列 / 列数)
+        If 列数 <> 0 Then 滑块长度 = 可滚动范围 * (显示几列 / 列数)
         ' Length is kept between 滑块最小尺寸 and the track width, then set to 0 when 显示几列 exceeds 列数.
         If 滑块长度 < 滑块最小尺寸 Then
             滑块长度 = 滑块最小尺寸
@@ -385,18 +386,22 @@ Public Class 水平滚动条   '变速滚动条
             滑块.makeFace(smallBMP)
             If smallBMP IsNot Nothing Then
                 最终画布g.DrawImageUnscaled(smallBMP, 滑块.Left, 滑块.Top)
+                smallBMP.Dispose()
             End If
             smallBMP = Nothing
             减.makeFace(smallBMP)
             If smallBMP IsNot Nothing Then
                 最终画布g.DrawImageUnscaled(smallBMP, clb.Left, clb.Top)
+                smallBMP.Dispose()
             End If
             smallBMP = Nothing
             加.makeFace(smallBMP)
             If smallBMP IsNot Nothing Then
                 最终画布g.DrawImageUnscaled(smallBMP, clb.Right - 加.Width, clb.Top)
+                smallBMP.Dispose()
             End If
             smallBMP = Nothing
+            最终画布g.Dispose()
             最终画布g = Nothing
             clb = Nothing
 

@@ -146,10 +146,10 @@ Public Class 垂直滚动条
 			If 新的 < 0 Then 新的 = 0
 		End If
 
-		RaiseEvent 滚动Event(Me, djh, 新的) '绕过第几行属性通知第几行被改变
+		If 新的 <> djh Then RaiseEvent 滚动Event(Me, djh, 新的) '绕过第几行属性通知第几行被改变
 
 		' Writing djh directly skips updateOther, so the thumb being dragged is not repositioned.
-		' The event fires even when the row is unchanged.
+		' The event fires only when the row changes.
 		djh = 新的
 	End Sub
 
@@ -168,10 +168,12 @@ Public Class 垂直滚动条
 		Dim 滚动条箭头尺寸 As Integer = 滑块.滚动条箭头尺寸
 
 		' 本控件其实是一个"单"滚动条，缩略了 "减" "加" 两个按钮, 把滑块位置加上滚动条箭头尺寸,  而不直接加 加? 为了修改 滑块 时，不改变长度, 改变滚动条箭头尺寸 因为滑块起始位置要 +滚动条箭头尺寸
-		滑块位置 = CInt(滚动条箭头尺寸 + 拖动范围 * (第几行 / 行数))
+		' With no rows the thumb stays at the top and nothing is divided by 行数.
+		滑块位置 = 滚动条箭头尺寸
+		If 行数 <> 0 Then 滑块位置 = CInt(滚动条箭头尺寸 + 拖动范围 * (第几行 / 行数))
 
 		' 以下, 不直接用属性 滑块Top 也是为了修改滑块，不改变其他
-		滑块长度 = CInt(拖动范围 * (显示几行 / 行数))
+		If 行数 <> 0 Then 滑块长度 = CInt(拖动范围 * (显示几行 / 行数))
 		' The minimum size is applied before the track cap, so the cap wins on a short track. When
 		' every row fits, the thumb length is 0.
 		If 滑块长度 < 滑块最小尺寸 Then 滑块长度 = 滑块最小尺寸
@@ -276,17 +278,18 @@ Public Class 垂直滚动条
 		滑块.makeFace(tmpBmp)
 		' The thumb is drawn first, so the arrow faces drawn after it cover any overlap at the
 		' ends.
-		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, 滑块.Left, 滑块.Top)
+		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, 滑块.Left, 滑块.Top) : tmpBmp.Dispose()
 
 		tmpBmp = Nothing
 		减.makeFace(tmpBmp)
-		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, rctBCR.Left, rctBCR.Top)
+		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, rctBCR.Left, rctBCR.Top) : tmpBmp.Dispose()
 
 		tmpBmp = Nothing
 		加.makeFace(tmpBmp)
-		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, rctBCR.Left, rctBCR.Bottom - 加.Height)
+		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, rctBCR.Left, rctBCR.Bottom - 加.Height) : tmpBmp.Dispose()
 
 		tmpBmp = Nothing
+		g.Dispose()
 		g = Nothing
 		rctBCR = Nothing
 	End Sub

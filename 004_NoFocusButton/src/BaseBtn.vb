@@ -146,6 +146,7 @@ Public Class BaseBtn
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
         g.DrawString(str, font, brush, rct, sf)
+        sf.Dispose()
     End Sub
     Public Overridable Sub defaultFace(ByRef returnBMP As System.Drawing.Bitmap)
 
@@ -202,9 +203,13 @@ Public Class BaseBtn
         ' When disabled, an inverted copy is drawn one pixel down and right before the normal
         ' text, so the normal text sits on top of it.
         If Me.Enabled = False Then
-            居中写字(g, FaceTextValue, Me.Font, New SolidBrush(invertColor(前景色)), New Rectangle(defaultR.Left + 1, defaultR.Top + 1, defaultR.Width, defaultR.Height))
+            Using 反色刷 As New SolidBrush(invertColor(前景色))
+                居中写字(g, FaceTextValue, Me.Font, 反色刷, New Rectangle(defaultR.Left + 1, defaultR.Top + 1, defaultR.Width, defaultR.Height))
+            End Using
         End If
-        居中写字(g, FaceTextValue, Me.Font, New SolidBrush(前景色), defaultR)
+        Using 前景刷 As New SolidBrush(前景色)
+            居中写字(g, FaceTextValue, Me.Font, 前景刷, defaultR)
+        End Using
 
         If Me.Enabled = True Then
             ' Only whether 阴影颜色 is Empty matters here; the shadow itself uses the inverted text
@@ -212,7 +217,9 @@ Public Class BaseBtn
             ' repaint, so the change shows on the next repaint.
             If Me.阴影颜色 <> Color.Empty Then
                 Dim r As Rectangle = Me.ClientRectangle
-                居中写字(g, FaceTextValue, Me.Font, New SolidBrush(invertColor(前景色)), New Rectangle(r.Left - 1, r.Top - 1, r.Width, r.Height))
+                Using 阴影刷 As New SolidBrush(invertColor(前景色))
+                    居中写字(g, FaceTextValue, Me.Font, 阴影刷, New Rectangle(r.Left - 1, r.Top - 1, r.Width, r.Height))
+                End Using
 
             End If
         End If
@@ -238,7 +245,9 @@ Public Class BaseBtn
         ' Raised after all default drawing, so handlers draw on top. Both arguments are ByRef, so
         ' a handler can swap the bitmap the caller gets back.
         RaiseEvent editDefaultFaceBMP(g, returnBMP)
+        g.Dispose()
         g = Nothing
+        画刷.Dispose()
         画刷 = Nothing
 
 
@@ -265,6 +274,9 @@ Public Class BaseBtn
         End With
 
         If returnBMP Is Nothing Then
+            ' An empty client area, such as a thumb when every row fits, has no face: the caller
+            ' gets Nothing, as the Bitmap constructor rejects a zero width or height.
+            If w = 0 OrElse h = 0 Then Exit Sub
             returnBMP = New Bitmap(w, h)
 
 
@@ -300,6 +312,7 @@ Public Class BaseBtn
         End If
 
 
+        g.Dispose()
         g = Nothing
 
     End Sub

@@ -83,6 +83,10 @@ Public Class HorzScrollbarTests
         Assert.Equal(2, bar.滑块.Width)
         bar.显示几列 = 1001
         Assert.Equal(0, bar.滑块.Width)
+        Assert.NotNull(Face(bar))
+        bar.列数 = 0
+        Assert.Equal(0, bar.滑块.Width)
+        Assert.Equal(bar.滑块.Left最小值(), bar.滑块.Left)
     End Sub
 
     <Fact>

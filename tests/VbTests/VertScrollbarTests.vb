@@ -74,6 +74,10 @@ Public Class VertScrollbarTests
         Assert.Equal(2, bar.滑块.Height)
         bar.显示几行 = 1001
         Assert.Equal(0, bar.滑块.Height)
+        Assert.NotNull(Face(bar))
+        bar.行数 = 0
+        Assert.Equal(0, bar.滑块.Height)
+        Assert.Equal(bar.滑块.Top最小值(), bar.滑块.Top)
     End Sub
 
     <Fact>
