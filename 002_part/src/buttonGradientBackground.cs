@@ -52,6 +52,7 @@ namespace 按钮背景图函数库
 			// The image is drawn at its own size and not scaled. A larger target leaves the rest
 			// transparent, and a smaller one crops it.
 			g.DrawImageUnscaled(bmp, 0, 0);
+			g.Dispose();
 			bmp = (Bitmap)b.Clone();
 			b.Dispose();
 		}
@@ -154,6 +155,8 @@ namespace 按钮背景图函数库
 			g = Graphics.FromImage(b);
 			g.Clear(bgColor);
 			g.FillRectangle(hBrush, new Rectangle(0, 0, width, height));
+			g.Dispose();
+			hBrush.Dispose();
 
 			return b;
 		}
@@ -210,6 +213,7 @@ namespace 按钮背景图函数库
 			brush = new LinearGradientBrush(new Point(0, 0), new Point(0, Height), ColorStart, ColorEnd);
 			g = Graphics.FromImage(b);
 			g.FillRectangle(brush, new Rectangle(0, 0, 1, Height));
+			g.Dispose();
 			g = null;
 			brush.Dispose();
 			return b;

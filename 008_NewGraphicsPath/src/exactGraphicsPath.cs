@@ -137,6 +137,7 @@ namespace NewGraphicsPath
 			PointF[] p = arrayListToPoints(arrPath);
 			path2.AddPolygon(p);
 			reg  = new Region(path2);
+			path2.Dispose();
 			
 			return reg;
 		}
@@ -153,6 +154,7 @@ namespace NewGraphicsPath
 			PointF[] p = arrayListToPoints(arrPath);
 			path2.AddPolygon(p);
 			reg  = new Region(path2);
+			path2.Dispose();
 			
 			return reg;
 		}
@@ -167,6 +169,7 @@ namespace NewGraphicsPath
 			PointF[] p = arrayListToPoints(arrPath);
 			path2.AddPolygon(p);
 			reg  = new Region(path2);
+			path2.Dispose();
 			return reg;
 		}
 		public static Region pieRegion(RectangleF rect,float angleStart ,float angleEnd)
@@ -178,6 +181,7 @@ namespace NewGraphicsPath
 			PointF[] p = arrayListToPoints(arrPath);
 			path2.AddPolygon(p);
 			Region reg = new Region(path2);
+			path2.Dispose();
 			return reg;
 		}
 		public static void addCircle( ref System.Drawing.Drawing2D.GraphicsPath g,float Ox,float Oy,float radius)
