@@ -242,9 +242,11 @@ Public Class 水平滚动条   '变速滚动条
         ' Example: range 112, column 41 of 82 gives Left 14 + 56 = 70, and 显示几列 19 gives length
         ' 26. With no columns the thumb stays at the left end and nothing is divided by 列数.
         Dim 滑块新位置 As Integer = 箭头尺寸
-        If 列数 <> 0 Then 滑块新位置 = 箭头尺寸 + 可滚动范围 * (第几列 / 列数)
+        If 列数 <> 0 Then
+            滑块新位置 = 箭头尺寸 + 可滚动范围 * (第几列 / 列数)
 
-        If 列数 <> 0 Then 滑块长度 = 可滚动范围 * (显示几列 / 列数)
+            滑块长度 = 可滚动范围 * (显示几列 / 列数)
+        End If
         ' Length is kept between 滑块最小尺寸 and the track width, then set to 0 when 显示几列 exceeds 列数.
         If 滑块长度 < 滑块最小尺寸 Then
             滑块长度 = 滑块最小尺寸

@@ -170,10 +170,12 @@ Public Class 垂直滚动条
 		' 本控件其实是一个"单"滚动条，缩略了 "减" "加" 两个按钮, 把滑块位置加上滚动条箭头尺寸,  而不直接加 加? 为了修改 滑块 时，不改变长度, 改变滚动条箭头尺寸 因为滑块起始位置要 +滚动条箭头尺寸
 		' With no rows the thumb stays at the top and nothing is divided by 行数.
 		滑块位置 = 滚动条箭头尺寸
-		If 行数 <> 0 Then 滑块位置 = CInt(滚动条箭头尺寸 + 拖动范围 * (第几行 / 行数))
+		If 行数 <> 0 Then
+			滑块位置 = CInt(滚动条箭头尺寸 + 拖动范围 * (第几行 / 行数))
 
-		' 以下, 不直接用属性 滑块Top 也是为了修改滑块，不改变其他
-		If 行数 <> 0 Then 滑块长度 = CInt(拖动范围 * (显示几行 / 行数))
+			' 以下, 不直接用属性 滑块Top 也是为了修改滑块，不改变其他
+			滑块长度 = CInt(拖动范围 * (显示几行 / 行数))
+		End If
 		' The minimum size is applied before the track cap, so the cap wins on a short track. When
 		' every row fits, the thumb length is 0.
 		If 滑块长度 < 滑块最小尺寸 Then 滑块长度 = 滑块最小尺寸
