@@ -1,6 +1,5 @@
 Imports AIPGroup
 Imports 滚动条滑块
-Imports 滚动条按钮
 Imports 按钮背景图函数库
 Imports Form系统按钮样式
 Imports NoFocusButton

@@ -1,6 +1,5 @@
 Imports AIPGroup
 Imports 滚动条滑块
-Imports 滚动条按钮
 Imports 按钮背景图函数库
 Imports Form系统按钮样式
 Imports NoFocusButton
@@ -33,46 +32,46 @@ Public Class 垂直滚动条
 	End Sub
 
 	'下面, 等价情况下，尽量使用属性.
-	Private djh As Integer = 0  ' 第几行
+	Private 第几行Value As Integer = 0
 	Public Property 第几行() As Integer
 		Get
-			Return djh
+			Return 第几行Value
 		End Get
 		Set(ByVal Value As Integer)
-			djh = Value
+			第几行Value = Value
 			updateOther()
 		End Set
 	End Property
 
-	Private xshjh As Integer = 19 '显示几行
+	Private 显示几行Value As Integer = 19
 	Public Property 显示几行() As Integer
 		Get
-			Return xshjh
+			Return 显示几行Value
 		End Get
 		Set(ByVal Value As Integer)
-			xshjh = Value
+			显示几行Value = Value
 			updateOther()
 		End Set
 	End Property
 
-	Private hsh As Integer = 82 ' 行数
+	Private 行数Value As Integer = 82
 	Public Property 行数() As Integer
 		Get
-			Return hsh
+			Return 行数Value
 		End Get
 		Set(ByVal Value As Integer)
-			hsh = Value
+			行数Value = Value
 			updateOther()
 		End Set
 	End Property
 
-	Private hkzxchc As Integer = 5 '滑块最小尺寸
+	Private 滑块最小尺寸Value As Integer = 5
 	Protected Friend Property 滑块最小尺寸() As Integer
 		Get
-			Return hkzxchc
+			Return 滑块最小尺寸Value
 		End Get
 		Set(ByVal Value As Integer)
-			hkzxchc = Value
+			滑块最小尺寸Value = Value
 			updateOther()
 		End Set
 	End Property
@@ -88,11 +87,11 @@ Public Class 垂直滚动条
 		Dim 滑块最大可能值 As Integer = ClientRectangle.Height - 滚动条箭头尺寸, 旧的 As Integer, 新的 As Integer
 		If 新位置 > 滑块最大可能值 Then Exit Sub
 
-		新的 = CInt(hsh * ((新位置 - 滚动条箭头尺寸) / 拖动范围()))
+		新的 = CInt(行数Value * ((新位置 - 滚动条箭头尺寸) / 拖动范围()))
 		If 新的 > 行数 Then 新的 = 行数
 		If 新的 < 0 Then 新的 = 0
 
-		旧的 = CInt(hsh * ((滑块.Top - 滚动条箭头尺寸) / 拖动范围()))
+		旧的 = CInt(行数Value * ((滑块.Top - 滚动条箭头尺寸) / 拖动范围()))
 		If 旧的 > 行数 Then 旧的 = 行数
 		If 旧的 < 0 Then 旧的 = 0
 
@@ -128,7 +127,7 @@ Public Class 垂直滚动条
 
 	Public Sub 更新属性第几行(ByVal 滑块位置 As Integer)
 
-		Dim 旧的 As Integer, 新的 As Integer
+		Dim 新的 As Integer
 
 		'下面, 等价情况下，尽量使用属性.
 		If 滑块位置 = 滑块.Top最小值() Then
@@ -139,18 +138,18 @@ Public Class 垂直滚动条
 			Dim 滚动条箭头尺寸 As Integer = 滑块.滚动条箭头尺寸
 
 			' 本控件其实是一个"单"滚动条，缩略了 "减" "加" 两个按钮, 旧的, 新的滑块最小值都该加上 滚动条箭头尺寸
-			新的 = CInt(hsh * ((滑块位置 - 滚动条箭头尺寸) / 拖动范围()))
+			新的 = CInt(行数Value * ((滑块位置 - 滚动条箭头尺寸) / 拖动范围()))
 
 			' 拖动太快了， 出错了
 			If 新的 > 行数 Then 新的 = 行数
 			If 新的 < 0 Then 新的 = 0
 		End If
 
-		If 新的 <> djh Then RaiseEvent 滚动Event(Me, djh, 新的) '绕过第几行属性通知第几行被改变
+		If 新的 <> 第几行Value Then RaiseEvent 滚动Event(Me, 第几行Value, 新的) '绕过第几行属性通知第几行被改变
 
-		' Writing djh directly skips updateOther, so the thumb being dragged is not repositioned.
-		' The event fires only when the row changes.
-		djh = 新的
+		' Writing 第几行Value directly skips updateOther, so the thumb being dragged is not
+		' repositioned. The event fires only when the row changes.
+		第几行Value = 新的
 	End Sub
 
 	Public Function 拖动范围() As Integer

@@ -35,7 +35,7 @@ Public Class 水平滚动条   '变速滚动条
     '  针对滑块滚动的属性
     '------------------------------------
 
-    Dim djh As Integer = 0
+    Dim 第几列Value As Integer = 0
     ''' <summary>
     ''' 第几列=滑块滚到这一列了，是一个滑块的位置值，可能滑块已到第一列位置，但.第几列=0.1也是0
     ''' </summary>
@@ -48,34 +48,34 @@ Public Class 水平滚动条   '变速滚动条
     ''' <remarks></remarks>
     Public Property 第几列() As Integer
         Get
-            Return djh
+            Return 第几列Value
         End Get
         Set(ByVal value As Integer)
-            djh = value
+            第几列Value = value
 
             ' Setters do not clamp. Every change repositions and resizes the thumb.
             updateOther()
         End Set
     End Property
 
-    Dim xshjh As Integer = 19
+    Dim 显示几列Value As Integer = 19
     Public Property 显示几列() As Integer
         Get
-            Return xshjh
+            Return 显示几列Value
         End Get
         Set(ByVal value As Integer)
-            xshjh = value
+            显示几列Value = value
             updateOther()
         End Set
     End Property
 
-    Dim hsh As Integer = 82
+    Dim 列数Value As Integer = 82
     Public Property 列数() As Integer
         Get
-            Return hsh
+            Return 列数Value
         End Get
         Set(ByVal value As Integer)
-            hsh = value
+            列数Value = value
 
             updateOther()
         End Set
@@ -85,13 +85,13 @@ Public Class 水平滚动条   '变速滚动条
     ''' 为了不让滑块过于缩小，最小尺寸
     ''' </summary>
     ''' <remarks></remarks>
-    Dim hkzxchc As Integer = 5
+    Dim 滑块最小尺寸Value As Integer = 5
     Protected Friend Property 滑块最小尺寸() As Integer
         Get
-            Return hkzxchc
+            Return 滑块最小尺寸Value
         End Get
         Set(ByVal newSize As Integer)
-            hkzxchc = newSize
+            滑块最小尺寸Value = newSize
 
             updateOther()
         End Set
@@ -118,7 +118,7 @@ Public Class 水平滚动条   '变速滚动条
         If 新位置 > 最右位置 Then
             Exit Sub
         End If
-        目标列数 = Me.hsh * ((新位置 - 箭头宽度) / (拖动范围()))
+        目标列数 = Me.列数Value * ((新位置 - 箭头宽度) / (拖动范围()))
 
         If 目标列数 > 列数 Then
             目标列数 = 列数
@@ -130,7 +130,7 @@ Public Class 水平滚动条   '变速滚动条
         ' Moves by target minus the column under the thumb's current Left, so the move goes
         ' through 滚动, which clamps it and raises the event.
         Dim 当前列 As Integer
-        当前列 = Me.hsh * ((滑块.Left - 箭头宽度) / (拖动范围()))
+        当前列 = Me.列数Value * ((滑块.Left - 箭头宽度) / (拖动范围()))
 
         If 当前列 > 列数 Then
             当前列 = 列数
@@ -196,32 +196,32 @@ Public Class 水平滚动条   '变速滚动条
     ''' <param name="滑块位置">MouseNowValue-滑块拖到的地址</param>
     ''' <remarks></remarks>
     Public Sub 更新属性第几列(ByVal 滑块位置 As Integer)
-        Dim new跟this不等 As Integer
+        Dim 新列 As Integer
         ' The thumb's Left limits map exactly to 0 and 列数, so the ends are reached despite
         ' rounding.
         If 滑块位置 = 滑块.Left最小值() Then
-            new跟this不等 = 0
+            新列 = 0
         ElseIf 滑块位置 = 滑块.Left最大值() Then
-            new跟this不等 = 列数
+            新列 = 列数
         Else
             Dim 箭头尺寸 As Integer = 滑块.滚动条箭头尺寸
-            new跟this不等 = Me.hsh * ((滑块位置 - 箭头尺寸) / (拖动范围()))
+            新列 = Me.列数Value * ((滑块位置 - 箭头尺寸) / (拖动范围()))
 
-            If new跟this不等 > 列数 Then
-                new跟this不等 = 列数
+            If 新列 > 列数 Then
+                新列 = 列数
             End If
-            If new跟this不等 < 0 Then
-                new跟this不等 = 0
+            If 新列 < 0 Then
+                新列 = 0
             End If
         End If
 
         '保存 old
-        If new跟this不等 <> djh Then RaiseEvent 滚动Event(Me, djh, new跟this不等)
+        If 新列 <> 第几列Value Then RaiseEvent 滚动Event(Me, 第几列Value, 新列)
 
-        ' Writes djh directly instead of 第几列, so updateOther does not run mid-drag and the thumb
-        ' is not snapped back to the rounded column while it moves. The event is raised only when
-        ' the column changes, before djh changes, so handlers still see the old value.
-        djh = new跟this不等
+        ' Writes 第几列Value directly instead of 第几列, so updateOther does not run mid-drag and the
+        ' thumb is not snapped back to the rounded column while it moves. The event is raised only
+        ' when the column changes, before 第几列Value changes, so handlers still see the old value.
+        第几列Value = 新列
 
 
     End Sub
@@ -301,12 +301,12 @@ Public Class 水平滚动条   '变速滚动条
 
         If Addi < 0 Then
             '个数向后转
-            If Me.djh = 0 Then
+            If Me.第几列Value = 0 Then
                 ' Stops repeating at the edge. The 滚动 call below then returns without effect.
                 Me.Stop定时器()
             End If
         Else
-            If Me.djh = Me.hsh Then
+            If Me.第几列Value = Me.列数Value Then
                 Me.Stop定时器()
             End If
         End If
