@@ -246,9 +246,7 @@ Public Class BaseBtn
         ' a handler can swap the bitmap the caller gets back.
         RaiseEvent editDefaultFaceBMP(g, returnBMP)
         g.Dispose()
-        g = Nothing
         画刷.Dispose()
-        画刷 = Nothing
 
 
     End Sub
@@ -313,7 +311,6 @@ Public Class BaseBtn
 
 
         g.Dispose()
-        g = Nothing
 
     End Sub
     Private Sub BaseBtn_makeCodesEvent(ByVal sender As Object, ByRef returnCodes As System.Collections.ArrayList, ByVal src As String, ByVal fileDir As String, ByRef fileList As System.Collections.ArrayList, ByVal codesType As String) Handles MyBase.makeCodesEvent

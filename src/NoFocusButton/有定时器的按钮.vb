@@ -64,13 +64,12 @@ Public Class 有定时器的按钮
         If useTimer And e.Button = Windows.Forms.MouseButtons.Left Then
             If Not 拖动失误(MousePositionOfMouseDown, MousePosition) Then
                 Dim ms As Integer
-                Dim ac As Integer
-                '两点的距离
-                ac = Round(LenBetween(MousePositionOfMouseDown, MousePosition))
+                Dim 距离 As Integer
+                距离 = Round(LenBetween(MousePositionOfMouseDown, MousePosition))
 
                 ' Each pixel of drag shortens the interval by 加速度 ms, e.g. base 300, 加速度 3, 50 px
                 ' away gives 300 - 150 = 150 ms.
-                ms = speed - ac * addSpeed
+                ms = speed - 距离 * addSpeed
                 ' Windows Forms Timer rejects an Interval below 1, so far drags are clamped to 1
                 ' ms.
                 If ms < 1 Then ms = 1

@@ -75,8 +75,6 @@ Public Class BaseOfScrollbar
         End If
 
         g.Dispose()
-        g = Nothing
-        newD = Nothing
         ' The caller gets a copy, so the working bitmap can be disposed here.
         returnBMP = CType(bitmap.Clone, Bitmap)
         bitmap.Dispose()
@@ -104,7 +102,7 @@ Public Class BaseOfScrollbar
 
     Private Sub BaseOfScrollbar_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' The face is drawn here only when auto-painting is off.
-        If faceAutoPaintValue.Equals(False) Then
+        If Not faceAutoPaintValue Then
             Me.paintFace(e.Graphics)
         End If
     End Sub

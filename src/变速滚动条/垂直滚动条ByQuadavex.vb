@@ -289,10 +289,7 @@ Public Class 垂直滚动条
 		加.makeFace(tmpBmp)
 		If Not tmpBmp Is Nothing Then g.DrawImageUnscaled(tmpBmp, rctBCR.Left, rctBCR.Bottom - 加.Height) : tmpBmp.Dispose()
 
-		tmpBmp = Nothing
 		g.Dispose()
-		g = Nothing
-		rctBCR = Nothing
 	End Sub
 
 End Class

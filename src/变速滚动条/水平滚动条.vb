@@ -402,10 +402,7 @@ Public Class 水平滚动条   '变速滚动条
                 最终画布g.DrawImageUnscaled(smallBMP, clb.Right - 加.Width, clb.Top)
                 smallBMP.Dispose()
             End If
-            smallBMP = Nothing
             最终画布g.Dispose()
-            最终画布g = Nothing
-            clb = Nothing
 
         End If
     End Sub

@@ -22,7 +22,7 @@ Public Class 水平滚动条的ContextMenuStrip
     End Property
 
     '菜单所有项被点击，就都是点击到scrollbar的位置了
-    Private Sub 垂直滚动条的ContextMenuStrip_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles Me.ItemClicked
+    Private Sub 水平滚动条的ContextMenuStrip_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles Me.ItemClicked
         ' Items do nothing until 我是哪个水平滚动条右键菜单 is set.
         If whichScrollbar Is Nothing Then
             Exit Sub
