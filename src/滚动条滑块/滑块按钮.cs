@@ -23,7 +23,7 @@ namespace 滚动条滑块 {
 		/// Screen coordinate of the pointer at the last handled event, so each move applies only
 		/// the newest delta.
 		/// </summary>
-		private int bp;
+		private int lastPointer;
 
 		/// <summary>
 		/// Thumb position when the left button went down, reported unchanged until the next press.
@@ -40,20 +40,18 @@ namespace 滚动条滑块 {
 
 		private void 滑块按钮_MouseDown(object sender, MouseEventArgs e)
 		{
-			bool flag = e.Button == MouseButtons.Left;
-			if (flag)
+			if (e.Button == MouseButtons.Left)
 			{
-				bool flag2 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直;
-				if (flag2)
+				if (this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直)
 				{
 					// Screen coordinates keep the delta steady, because the control moves under
 					// the pointer.
-					this.bp = Control.MousePosition.Y;
+					this.lastPointer = Control.MousePosition.Y;
 					this.DownPos = this.Top;
 				}
 				else
 				{
-					this.bp = Control.MousePosition.X;
+					this.lastPointer = Control.MousePosition.X;
 					this.DownPos = this.Left;
 				}
 			}
@@ -61,110 +59,93 @@ namespace 滚动条滑块 {
 
 		private void 滑块按钮_MouseMove(object sender, MouseEventArgs e)
 		{
-			bool flag = e.Button == MouseButtons.Left;
-			if (flag)
+			if (e.Button == MouseButtons.Left)
 			{
-				bool flag2 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直;
-				if (flag2)
+				if (this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直)
 				{
-					int num = this.Top;
+					int oldTop = this.Top;
 					int y = Control.MousePosition.Y;
-					int num2 = this.Top最小值();
-					int num3 = this.Top最大值();
+					int minTop = this.Top最小值();
+					int maxTop = this.Top最大值();
 					// Positive when the pointer moved up. Subtracting it from Top moves the thumb
 					// with the pointer.
-					int num4 = checked(this.bp - y);
-					this.bp = y;
-					bool flag3 = num4 < 0;
-					if (flag3)
+					int delta = checked(this.lastPointer - y);
+					this.lastPointer = y;
+					if (delta < 0)
 					{
-						int num5 = checked(this.Top - num4);
-						bool flag4 = num5 > num3;
-						if (flag4)
+						int newTop = checked(this.Top - delta);
+						if (newTop > maxTop)
 						{
-							num5 = num3;
+							newTop = maxTop;
 						}
 						// Moving down is clamped only against the maximum, and moving up only
 						// against the minimum.
-						this.Top = num5;
+						this.Top = newTop;
 					}
 					else
 					{
-						bool flag5 = num4 > 0;
-						if (flag5)
+						if (delta > 0)
 						{
-							int num5 = checked(this.Top - num4);
-							bool flag6 = num5 < num2;
-							if (flag6)
+							int newTop = checked(this.Top - delta);
+							if (newTop < minTop)
 							{
-								num5 = num2;
+								newTop = minTop;
 							}
-							this.Top = num5;
+							this.Top = newTop;
 						}
 					}
-					int num6 = this.Top;
-					bool flag7 = num != num6;
-					if (flag7)
+					if (oldTop != this.Top)
 					{
 						// Reports the change that actually happened after clamping, as old minus
 						// new. For example, Top 40 to 55 reports -15, so a positive value means up
 						// or left.
-						this.拖动Event?.Invoke(this, checked(num - num6));
+						this.拖动Event?.Invoke(this, checked(oldTop - this.Top));
 					}
 					this.NowPos = this.Top;
 					// Raised on every move while the thumb is away from its press position, even
 					// if this step was clamped to zero.
-					bool flag8 = this.NowPos != this.DownPos;
-					if (flag8)
+					if (this.NowPos != this.DownPos)
 					{
 						this.滑块被拖动Event?.Invoke(this, this.DownPos, this.NowPos);
 					}
 				}
 				else
 				{
-					bool flag9 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平;
-					if (flag9)
+					if (this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平)
 					{
-						int num7 = this.Left;
+						int oldLeft = this.Left;
 						int x = Control.MousePosition.X;
-						int num8 = this.Left最小值();
-						int num9 = this.Left最大值();
-						int num10 = checked(this.bp - x);
-						this.bp = x;
-						bool flag10 = num10 < 0;
-						if (flag10)
+						int minLeft = this.Left最小值();
+						int maxLeft = this.Left最大值();
+						int delta = checked(this.lastPointer - x);
+						this.lastPointer = x;
+						if (delta < 0)
 						{
-							int num11 = checked(this.Left - num10);
-							bool flag11 = num11 > num9;
-							if (flag11)
+							int newLeft = checked(this.Left - delta);
+							if (newLeft > maxLeft)
 							{
-								num11 = num9;
+								newLeft = maxLeft;
 							}
-							this.Left = num11;
+							this.Left = newLeft;
 						}
 						else
 						{
-							bool flag12 = num10 > 0;
-							if (flag12)
+							if (delta > 0)
 							{
-								int num11 = checked(this.Left - num10);
-								bool flag13 = num11 < num8;
-								if (flag13)
+								int newLeft = checked(this.Left - delta);
+								if (newLeft < minLeft)
 								{
-									num11 = num8;
+									newLeft = minLeft;
 								}
-								this.Left = num11;
+								this.Left = newLeft;
 							}
 						}
-						int num12 = this.Left;
-						bool flag14 = num7 != num12;
-						if (flag14)
+						if (oldLeft != this.Left)
 						{
-							this.拖动Event?.Invoke(this, checked(num7 - num12));
+							this.拖动Event?.Invoke(this, checked(oldLeft - this.Left));
 						}
 						this.NowPos = this.Left;
-						bool flag15 = this.NowPos != this.DownPos;
-						if (flag15)
+						if (this.NowPos != this.DownPos)
 						{
 							this.滑块被拖动Event?.Invoke(this, this.DownPos, this.NowPos);
 						}
@@ -177,15 +158,13 @@ namespace 滚动条滑块 {
 		{
 			// Fires on any button's release, even with no move, and reports the press position
 			// against the current one.
-			bool flag = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直;
-			if (flag)
+			if (this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直)
 			{
 				this.拖动结束Event?.Invoke(this, this.DownPos, this.Top);
 			}
 			else
 			{
-				bool flag2 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平;
-				if (flag2)
+				if (this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平)
 				{
 					this.拖动结束Event?.Invoke(this, this.DownPos, this.Left);
 				}
@@ -194,48 +173,41 @@ namespace 滚动条滑块 {
 
 		public void 更新滑块(int 位置)
 		{
-			int num = 位置;
-			bool flag = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直;
-			if (flag)
+			if (this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直)
 			{
-				int num2 = this.Top最大值();
+				int maxTop = this.Top最大值();
 				// The maximum is tested first. If the parent is too small, the maximum falls below
 				// the minimum and wins.
-				bool flag2 = num > num2;
-				if (flag2)
+				if (位置 > maxTop)
 				{
-					num = num2;
+					位置 = maxTop;
 				}
 				else
 				{
-					bool flag3 = num < this.Top最小值();
-					if (flag3)
+					if (位置 < this.Top最小值())
 					{
-						num = this.Top最小值();
+						位置 = this.Top最小值();
 					}
 				}
-				this.Top = num;
+				this.Top = 位置;
 			}
 			else
 			{
-				bool flag4 = this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平;
-				if (flag4)
+				if (this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平)
 				{
-					int num3 = this.Left最大值();
-					bool flag5 = num > num3;
-					if (flag5)
+					int maxLeft = this.Left最大值();
+					if (位置 > maxLeft)
 					{
-						num = num3;
+						位置 = maxLeft;
 					}
 					else
 					{
-						bool flag6 = num < this.Left最小值();
-						if (flag6)
+						if (位置 < this.Left最小值())
 						{
-							num = this.Left最小值();
+							位置 = this.Left最小值();
 						}
 					}
-					this.Left = num;
+					this.Left = 位置;
 				}
 			}
 		}
