@@ -67,7 +67,7 @@ namespace DrawBorderOfControl
 		{
 			// checked makes values outside the int range throw OverflowException instead of
 			// wrapping.
-			return checked((int)(Math.Round(Math.Round(i))));
+			return checked((int)Math.Round(i));
 		}
 		public static double sin(float i)
 		{
@@ -86,8 +86,7 @@ namespace DrawBorderOfControl
 		/// <returns></returns>
 		public static Point Point(int x, int y)
 		{
-			Point p = new Point(x, y);
-			return p;
+			return new Point(x, y);
 		}
 		#endregion
 
@@ -97,35 +96,35 @@ namespace DrawBorderOfControl
 			checked
 			{
 				int left = A.X;
-				int left2 = A.Y;
+				int top = A.Y;
 				int right = C.X;
-				int right2 = C.Y;
+				int bottom = C.Y;
 				Point p1;
 				Point p2;
 				// Color1 draws the left (1) and top (4) sides, and Color2 the bottom (2) and right
 				// (3) sides.
 				if (pos("1", Visible) != 0)
 				{
-					p1 = Point(left, left2);
-					p2 = Point(left, right2);
+					p1 = Point(left, top);
+					p2 = Point(left, bottom);
 					DrawLine(Color1, ref Canvas, p1, p2);
 				}
 				if (pos("4", Visible) != 0)
 				{
-					p1 = Point(left, left2);
-					p2 = Point(right, left2);
+					p1 = Point(left, top);
+					p2 = Point(right, top);
 					DrawLine(Color1, ref Canvas, p1, p2);
 				}
 				if (pos("2", Visible) != 0)
 				{
-					p1 = Point(left, right2);
-					p2 = Point(right, right2);
+					p1 = Point(left, bottom);
+					p2 = Point(right, bottom);
 					DrawLine(Color2, ref Canvas, p1, p2);
 				}
 				if (pos("3", Visible) != 0)
 				{
-					p1 = Point(right, right2);
-					p2 = Point(right, left2);
+					p1 = Point(right, bottom);
+					p2 = Point(right, top);
 					DrawLine(Color2, ref Canvas, p1, p2);
 				}
 			}
@@ -135,33 +134,33 @@ namespace DrawBorderOfControl
 			checked
 			{
 				int left = A.X;
-				int left2 = A.Y;
+				int top = A.Y;
 				int right = C.X;
-				int right2 = C.Y;
+				int bottom = C.Y;
 				Point p1;
 				Point p2;
 				if (pos("1", Visible) != 0)
 				{
-					p1 = Point(left, left2);
-					p2 = Point(left, right2);
+					p1 = Point(left, top);
+					p2 = Point(left, bottom);
 					DrawLine(Color1, ref Canvas, p1, p2);
 				}
 				if (pos("4", Visible) != 0)
 				{
-					p1 = Point(left, left2);
-					p2 = Point(right, left2);
+					p1 = Point(left, top);
+					p2 = Point(right, top);
 					DrawLine(Color4, ref Canvas, p1, p2);
 				}
 				if (pos("2", Visible) != 0)
 				{
-					p1 = Point(left, right2);
-					p2 = Point(right, right2);
+					p1 = Point(left, bottom);
+					p2 = Point(right, bottom);
 					DrawLine(Color2, ref Canvas, p1, p2);
 				}
 				if (pos("3", Visible) != 0)
 				{
-					p1 = Point(right, right2);
-					p2 = Point(right, left2);
+					p1 = Point(right, bottom);
+					p2 = Point(right, top);
 					DrawLine(Color3, ref Canvas, p1, p2);
 				}
 			}
@@ -432,7 +431,7 @@ namespace DrawBorderOfControl
 		}
 		#endregion DrawRCDouble 1234
 
-		#region DrawExactRoindRect 5678
+		#region DrawExactRoundRect 5678
 		public static void DrawExactSingleRoundRect(ref Graphics Canvas, Point P1, Point P2, int radius, Color Color1, Color Color2, string visible = "5678")
 		{
 			if (radius < 0)
@@ -466,7 +465,7 @@ namespace DrawBorderOfControl
 			DrawExactSingleRoundRect(ref Canvas, P1, P2, radius, Color1, Color2, visible);
 			DrawExactSingleRoundRect(ref Canvas, new Point(P1.X + 1, P1.Y + 1), new Point(P2.X - 1, P2.Y - 1), checked(radius - 1), Color3, Color4, visible);
 		}
-		#endregion DrawExactRoindRect
+		#endregion DrawExactRoundRect
 
 		#region 去掉边缘锯齿（5678）
 		#region 圆角矩形边缘的单色、双色
@@ -623,17 +622,16 @@ namespace DrawBorderOfControl
 			// The clip is the union of a strip radius + 1 wide along the right edge and a strip
 			// radius + 1 high along the bottom edge. Both are extended by penWidth. This replaces
 			// any existing clip on g.
-			System.Drawing.Rectangle rectPart = new Rectangle(Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Right - radius))), Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Top))), radius + 1, Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Height + penWidth))));
+			System.Drawing.Rectangle rectPart = new Rectangle(Convert.ToInt32(rect.Right - radius), Convert.ToInt32(rect.Top), radius + 1, Convert.ToInt32(rect.Height + penWidth));
 			System.Drawing.Region region = new Region(rectPart);
 
-			rectPart = new Rectangle(Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Left))), Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Bottom - radius))), Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Width + penWidth))), radius + 1);
+			rectPart = new Rectangle(Convert.ToInt32(rect.Left), Convert.ToInt32(rect.Bottom - radius), Convert.ToInt32(rect.Width + penWidth), radius + 1);
 			System.Drawing.Region region2 = new Region(rectPart);
 
 			region.Union(region2);
 			g.Clip = region; // the setter keeps its own copy
 			region.Dispose();
-			if (region2 != null)
-				region2.Dispose();
+			region2.Dispose();
 
 		}
 		#endregion
@@ -678,8 +676,6 @@ namespace DrawBorderOfControl
 				g.Clip = clip_clone; //恢复传入第一个参数前g原来的样子。1.9.5
 				clip_clone.Dispose();
 			}
-
-			clip_clone = null;
 		}
 		public static void draw双线圆角矩形边框(ref Graphics g, Pen pen1, Pen pen2, Pen pen3, Pen pen4, Rectangle rect, int radius = 8, string showWhich = "ABCD")
 		{
@@ -704,8 +700,6 @@ namespace DrawBorderOfControl
 				g.Clip = clip_clone; //恢复传入第一个参数前g原来的样子。1.9.5
 				clip_clone.Dispose();
 			}
-
-			clip_clone = null;
 		}
 
 		/// <summary>
@@ -730,7 +724,7 @@ namespace DrawBorderOfControl
 			// The inner rectangle is inset by the first pen's width and shrunk by both pens'
 			// widths. For a rectangle 100 wide with two 2-pixel pens, it starts at Left + 2 and is
 			// 96 wide.
-			Rectangle innerRect = new Rectangle(Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Left + pen1.Width))), Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Top + pen1.Width))), Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Width - pen1.Width - pen2.Width))), Convert.ToInt32(Math.Round(Convert.ToDouble(rect.Height - pen1.Width - pen2.Width))));
+			Rectangle innerRect = new Rectangle(Convert.ToInt32(rect.Left + pen1.Width), Convert.ToInt32(rect.Top + pen1.Width), Convert.ToInt32(rect.Width - pen1.Width - pen2.Width), Convert.ToInt32(rect.Height - pen1.Width - pen2.Width));
 			draw双色圆角矩形(ref g, pen3, pen4, innerRect, innerRadius, showWhich);
 
 		}
