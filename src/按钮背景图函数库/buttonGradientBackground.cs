@@ -1,12 +1,7 @@
 using System;
 using System.Drawing;
 using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
-using System.Drawing.Design;
-using System.Windows.Forms;
 using System.Drawing.Drawing2D;
-using System.Windows;
-using System.Drawing.Text;
 
 namespace 按钮背景图函数库
 {
@@ -85,8 +80,7 @@ namespace 按钮背景图函数库
 			checked
 			{
 				// Channels are 0 to 255, so 255 minus a channel stays in range.
-				Color result = RGBColor(255 - color.R, 255 - color.G, 255 - color.B);
-				return result;
+				return RGBColor(255 - color.R, 255 - color.G, 255 - color.B);
 			}
 		}
 	
@@ -106,9 +100,7 @@ namespace 按钮背景图函数库
 			checked
 			{
 				int b, g, r;
-                string s = "";
-
-				s = lowercase(ChangeRGB);
+                string s = lowercase(ChangeRGB);
 				
 				r = C.R ;
 				g = C.G ;
@@ -168,8 +160,7 @@ namespace 按钮背景图函数库
 			
 			b = new Bitmap(num, 1);
 
-			var loopTo = checked(num - 1);
-			for( int i = 0; i <= loopTo; i = checked(i + 1) ) {
+			for( int i = 0; i < num; i++ ) {
 				// Pixel i is raised by i*stepValue. With the defaults of 10 and 3, the last pixel
 				// is 27 above the first.
 				cl = AddRGBVal(color, checked(i * stepValue), changeRGB);
@@ -186,8 +177,7 @@ namespace 按钮背景图函数库
 			
 			b = new Bitmap(1, num);
 
-			var loopTo = checked(num - 1);
-			for( int i = 0; i <= loopTo; i = checked(i + 1) ) {
+			for( int i = 0; i < num; i++ ) {
 				cl = AddRGBVal(color, checked(i * stepValue), changeRGB);
 				b.SetPixel(0, i, cl);
 			}
@@ -214,18 +204,16 @@ namespace 按钮背景图函数库
 			g = Graphics.FromImage(b);
 			g.FillRectangle(brush, new Rectangle(0, 0, 1, Height));
 			g.Dispose();
-			g = null;
 			brush.Dispose();
 			return b;
 		}
 		
 		public static Bitmap btnVertGradient(Color ColorStart, int height = 25)
 		{
-			Color ColorEnd = Color.Black;
 			// The end colour is the start colour raised by the height on each channel. For
 			// example, height 50 turns (100,150,200) into (150,200,250), with each channel capped
 			// at 255.
-			ColorEnd = AddRGBVal(ColorStart, height);
+			Color ColorEnd = AddRGBVal(ColorStart, height);
 			return vertGradient(ColorStart, ColorEnd, height);
 		}
 		
@@ -257,9 +245,7 @@ namespace 按钮背景图函数库
 				int left = rct.Left;
 
 
-				var loopTo = rct.Right - 1;
-
-				for( int i = left; i < loopTo + 1; i++ ) {
+				for( int i = left; i < rct.Right; i++ ) {
 					// Every column of the rectangle gets the whole strip, stretched to the
 					// rectangle's height.
 					g.DrawImage(bmp, i, rct.Top, 1, h);
@@ -279,9 +265,7 @@ namespace 按钮背景图函数库
 			Bitmap bb;
 			bb = new Bitmap(Width, 1);
 			
-			int i = 0;
-				var loopTo = Width - 1;
-			for( i = 0; i <= loopTo; i = checked(i + 1) ) {
+			for( int i = 0; i < Width; i++ ) {
 
 				// The vertical strip is copied into a row, pixel y becoming pixel x, so both
 				// gradients share one brush path.
@@ -293,8 +277,7 @@ namespace 按钮背景图函数库
 		}
 		
 		public static Bitmap btnHorzGradient(Color ColorStart, int width = 25) {
-			Color ColorEnd = Color.Black;
-			ColorEnd = AddRGBVal(ColorStart, width);
+			Color ColorEnd = AddRGBVal(ColorStart, width);
 			return horzGradient(ColorStart, ColorEnd, width);
 		}
 		
@@ -325,9 +308,7 @@ namespace 按钮背景图函数库
 				int top = rct.Top;
 
 
-				var loopTo = rct.Bottom - 1;
-
-				for( int i = top; i < loopTo + 1; i++ ) {
+				for( int i = top; i < rct.Bottom; i++ ) {
 					// Every row of the rectangle gets the whole strip, stretched to the
 					// rectangle's width.
 					g.DrawImage(bmp, rct.Left, i, w, 1);
