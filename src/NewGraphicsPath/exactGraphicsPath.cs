@@ -32,13 +32,13 @@ namespace NewGraphicsPath
 		{
 			// cnt is the last index. An empty list gives -1, which yields a zero-length array.
 			int cnt = (arrayLst.Count -1) ;
-			PointF[] arrpt = new PointF[(int)Math.Round((double)(cnt))+1];
+			PointF[] arrpt = new PointF[cnt+1];
 			for(int i=0;i<=cnt;i++)
 			{
-			object item = arrayLst[(int)Math.Round((double)i)];
+			object item = arrayLst[i];
 			// A null entry becomes PointF.Empty. Any other entry must be a boxed PointF or the
 			// cast throws.
-			arrpt[(int)Math.Round((double)i)]= item == null ? PointF.Empty : (PointF)item;
+			arrpt[i]= item == null ? PointF.Empty : (PointF)item;
 			}
 			return arrpt;
 		}
@@ -240,13 +240,13 @@ namespace NewGraphicsPath
 		{
 			// Obtains the DC of the whole screen. It is never released here, and the returned
 			// Graphics does not release it either.
-			IntPtr cHandle= (IntPtr)GetDC(0);
+			IntPtr cHandle= GetDC(0);
 			
 			return Graphics.FromHdc(cHandle);
 		}
 		public static Graphics CreateGraphicsOfScreen()
 		{
-			IntPtr cHandle= (IntPtr)GetDC(0);
+			IntPtr cHandle= GetDC(0);
 			
 			return Graphics.FromHdc(cHandle);
 		}

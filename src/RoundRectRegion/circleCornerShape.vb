@@ -309,11 +309,8 @@ Public Class circleCornerShape
     ''' </summary>
     Public Shared Sub EditXY(ByRef P As ArrayList, ByVal x As Single, ByVal y As Single, ByVal O As PointF, Optional ByVal xy As String = "x")
         xy = xy.ToUpper
-        Dim ep As New PointF
         For i As Integer = 0 To (P.Count - 1)
-            Dim pp = P(i)
-            Dim p0 As PointF = ep
-            p0 = pp
+            Dim p0 As PointF = P(i)
             If xy.Contains("X") Then
                 p0.X = x * p0.X
             End If
@@ -433,8 +430,7 @@ Public Class circleCornerShape
     '''ABCD顺时针： ABCD顺时针
     ''' </summary>
     Public Shared Function RoundCornerRect(ByVal A As PointF, ByVal C As PointF, Optional ByVal Radius As Integer = 3, Optional ByVal showWhich As String = "5678") As Region
-        Dim re As New ArrayList
-        re = TheRCPoints(A, C, Radius, showWhich)
+        Dim re As ArrayList = TheRCPoints(A, C, Radius, showWhich)
         Dim gp As New Drawing2D.GraphicsPath()
         gp.AddPolygon(arrayListToPoints(re))
         Dim rgn As New Region(gp)
@@ -464,7 +460,7 @@ Public Class circleCornerShape
         Dim cy As Integer = 89
         ' Creates slots 0..90 filled with (-1, -1). If Parti is outside 1..4, slots 0 and 90 keep
         ' this value while slots 1..89 follow the Parti 1 signs.
-        For i = 1 To 91 - 1 + 1
+        For i = 1 To 91
             P.Add(New PointF(-1, -1))
         Next
         If Parti = 1 Then
@@ -511,9 +507,8 @@ Public Class circleCornerShape
     ''' last-to-first.
     ''' </summary>
     Public Shared Sub AddToP(ByVal SourceP As ArrayList, ByVal reverseSource As Boolean, ByRef TargetP As ArrayList)
-        Dim count1, count2 As Integer
+        Dim count1 As Integer
         count1 = SourceP.Count
-        count2 = TargetP.Count
         count1 -= 1
         If reverseSource Then '降序
             For i As Integer = count1 To 0 Step -1
@@ -635,28 +630,24 @@ Public Class circleCornerShape
             resultRegion.Xor(subRect)
             subRctC = New Point(subRect.Right, subRect.Bottom) '0距离。
             resultRegion.Union(NewGraphicsPath.exactGraphicsPath.ellipseRegion(RectangleOfCircle(subRctC, radius)))
-            subRect = Nothing
         End If
         If (showWhich.Contains("B")) Then
             subRect = New Rectangle(rct.Left, rct.Bottom - radius, radius, radius)
             resultRegion.Xor(subRect)
             subRctC = New Point(subRect.Right, subRect.Top) '0距离。
             resultRegion.Union(NewGraphicsPath.exactGraphicsPath.ellipseRegion(RectangleOfCircle(subRctC, radius)))
-            subRect = Nothing
         End If
         If (showWhich.Contains("C")) Then
             subRect = New Rectangle(rct.Right - radius, rct.Bottom - radius, radius, radius)
             resultRegion.Xor(subRect)
             subRctC = New Point(subRect.Left, subRect.Top) '0距离。
             resultRegion.Union(NewGraphicsPath.exactGraphicsPath.ellipseRegion(RectangleOfCircle(subRctC, radius)))
-            subRect = Nothing
         End If
         If (showWhich.Contains("D")) Then
             subRect = New Rectangle(rct.Right - radius, rct.Top, radius, radius)
             resultRegion.Xor(subRect)
             subRctC = New Point(subRect.Left, subRect.Bottom) '0距离。
             resultRegion.Union(NewGraphicsPath.exactGraphicsPath.ellipseRegion(RectangleOfCircle(subRctC, radius)))
-            subRect = Nothing
         End If
 
         Return resultRegion
@@ -814,33 +805,29 @@ Public Class circleCornerShape
         ' The region is built in the control's own coordinates at its current Width and Height and
         ' does not follow later resizes, so call again after the size changes. The other overloads
         ' differ only in control type.
-        Dim test5 As Rectangle
-        test5 = New Rectangle(0, 0, 矩形控件.Width, 矩形控件.Height)
-        矩形控件.Region = 圆角矩形Region(test5, radius, showWhich)
+        Dim 控件区域 As New Rectangle(0, 0, 矩形控件.Width, 矩形控件.Height)
+        矩形控件.Region = 圆角矩形Region(控件区域, radius, showWhich)
     End Sub
     ''' <summary>
     ''' [已用]用原控件大小创建同样大小的修改过的矩形控件。
     ''' </summary>
     Public Shared Sub 圆角化矩形控件(ByRef 矩形控件 As Windows.Forms.ButtonBase, Optional ByVal radius As Integer = 8, Optional ByVal showWhich As String = "ABCD")
-        Dim test5 As Rectangle
-        test5 = New Rectangle(0, 0, 矩形控件.Width, 矩形控件.Height)
-        矩形控件.Region = 圆角矩形Region(test5, radius, showWhich)
+        Dim 控件区域 As New Rectangle(0, 0, 矩形控件.Width, 矩形控件.Height)
+        矩形控件.Region = 圆角矩形Region(控件区域, radius, showWhich)
     End Sub
     ''' <summary>
     ''' [已用]用原控件大小创建同样大小的修改过的矩形控件。
     ''' </summary>
     Public Shared Sub 圆角化矩形控件(ByRef 矩形控件 As Windows.Forms.Label, Optional ByVal radius As Integer = 8, Optional ByVal showWhich As String = "ABCD")
-        Dim test5 As Rectangle
-        test5 = New Rectangle(0, 0, 矩形控件.Width, 矩形控件.Height)
-        矩形控件.Region = 圆角矩形Region(test5, radius, showWhich)
+        Dim 控件区域 As New Rectangle(0, 0, 矩形控件.Width, 矩形控件.Height)
+        矩形控件.Region = 圆角矩形Region(控件区域, radius, showWhich)
     End Sub
     ''' <summary>
     ''' [已用]用原控件大小创建同样大小的修改过的矩形控件。
     ''' </summary>
     Public Shared Sub 圆角化矩形控件(ByRef 矩形控件 As Windows.Forms.ListControl, Optional ByVal radius As Integer = 8, Optional ByVal showWhich As String = "ABCD")
-        Dim test5 As Rectangle
-        test5 = New Rectangle(0, 0, 矩形控件.Width, 矩形控件.Height)
-        矩形控件.Region = 圆角矩形Region(test5, radius, showWhich)
+        Dim 控件区域 As New Rectangle(0, 0, 矩形控件.Width, 矩形控件.Height)
+        矩形控件.Region = 圆角矩形Region(控件区域, radius, showWhich)
     End Sub
 
 
