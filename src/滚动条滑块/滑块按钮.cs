@@ -1,5 +1,3 @@
-using System.Resources;
-using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 
 namespace 滚动条滑块 {
@@ -10,14 +8,10 @@ namespace 滚动条滑块 {
 		/// </summary>
 		private 滑块按钮.HorzOrVert HorzOrVert拖动;
 
-		private 滑块按钮.拖动方向ChangedEventHandler 拖动方向ChangedEvent;
-
 		/// <summary>
 		/// Reserved length of each arrow button in pixels, defaulting to 25.
 		/// </summary>
 		private int arrowBtnSize;
-
-		private 滑块按钮.滚动条箭头尺寸ChangedEventHandler 滚动条箭头尺寸ChangedEvent;
 
 		/// <summary>
 		/// Screen coordinate of the pointer at the last handled event, so each move applies only
@@ -31,12 +25,6 @@ namespace 滚动条滑块 {
 		private int DownPos;
 
 		private int NowPos;
-
-		private 滑块按钮.滑块被拖动EventHandler 滑块被拖动Event;
-
-		private 滑块按钮.拖动结束EventHandler 拖动结束Event;
-
-		private 滑块按钮.拖动EventHandler 拖动Event;
 
 		private void 滑块按钮_MouseDown(object sender, MouseEventArgs e)
 		{
@@ -99,14 +87,14 @@ namespace 滚动条滑块 {
 						// Reports the change that actually happened after clamping, as old minus
 						// new. For example, Top 40 to 55 reports -15, so a positive value means up
 						// or left.
-						this.拖动Event?.Invoke(this, checked(oldTop - this.Top));
+						this.拖动?.Invoke(this, checked(oldTop - this.Top));
 					}
 					this.NowPos = this.Top;
 					// Raised on every move while the thumb is away from its press position, even
 					// if this step was clamped to zero.
 					if (this.NowPos != this.DownPos)
 					{
-						this.滑块被拖动Event?.Invoke(this, this.DownPos, this.NowPos);
+						this.滑块被拖动?.Invoke(this, this.DownPos, this.NowPos);
 					}
 				}
 				else
@@ -142,12 +130,12 @@ namespace 滚动条滑块 {
 						}
 						if (oldLeft != this.Left)
 						{
-							this.拖动Event?.Invoke(this, checked(oldLeft - this.Left));
+							this.拖动?.Invoke(this, checked(oldLeft - this.Left));
 						}
 						this.NowPos = this.Left;
 						if (this.NowPos != this.DownPos)
 						{
-							this.滑块被拖动Event?.Invoke(this, this.DownPos, this.NowPos);
+							this.滑块被拖动?.Invoke(this, this.DownPos, this.NowPos);
 						}
 					}
 				}
@@ -160,13 +148,13 @@ namespace 滚动条滑块 {
 			// against the current one.
 			if (this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.垂直)
 			{
-				this.拖动结束Event?.Invoke(this, this.DownPos, this.Top);
+				this.拖动结束?.Invoke(this, this.DownPos, this.Top);
 			}
 			else
 			{
 				if (this.HorzOrVert拖动 == 滑块按钮.HorzOrVert.水平)
 				{
-					this.拖动结束Event?.Invoke(this, this.DownPos, this.Left);
+					this.拖动结束?.Invoke(this, this.DownPos, this.Left);
 				}
 			}
 		}
@@ -248,16 +236,7 @@ namespace 滚动条滑块 {
 			this.Dock = DockStyle.None;
 		}
 
-		public event 滑块按钮.拖动方向ChangedEventHandler 拖动方向Changed {
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			add {
-				this.拖动方向ChangedEvent += value;
-			}
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove {
-				this.拖动方向ChangedEvent -= value;
-			}
-		}
+		public event 滑块按钮.拖动方向ChangedEventHandler 拖动方向Changed;
 
 		public 滑块按钮.HorzOrVert 拖动方向 {
 			get {
@@ -267,20 +246,11 @@ namespace 滚动条滑块 {
 				this.HorzOrVert拖动 = value;
 				// Fires even when the value is unchanged. The thumb is not re-clamped to the new
 				// axis.
-				this.拖动方向ChangedEvent?.Invoke(this);
+				this.拖动方向Changed?.Invoke(this);
 			}
 		}
 
-		public event 滑块按钮.滚动条箭头尺寸ChangedEventHandler 滚动条箭头尺寸Changed {
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			add {
-				this.滚动条箭头尺寸ChangedEvent += value;
-			}
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove {
-				this.滚动条箭头尺寸ChangedEvent -= value;
-			}
-		}
+		public event 滑块按钮.滚动条箭头尺寸ChangedEventHandler 滚动条箭头尺寸Changed;
 
 		public int 滚动条箭头尺寸 {
 			get {
@@ -289,42 +259,15 @@ namespace 滚动条滑块 {
 			set {
 				// The thumb is not moved here, so callers may need to call 更新滑块 to re-clamp it.
 				this.arrowBtnSize = value;
-				this.滚动条箭头尺寸ChangedEvent?.Invoke(this);
+				this.滚动条箭头尺寸Changed?.Invoke(this);
 			}
 		}
 
-		public event 滑块按钮.滑块被拖动EventHandler 滑块被拖动 {
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			add {
-				this.滑块被拖动Event += value;
-			}
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove {
-				this.滑块被拖动Event -= value;
-			}
-		}
+		public event 滑块按钮.滑块被拖动EventHandler 滑块被拖动;
 
-		public event 滑块按钮.拖动结束EventHandler 拖动结束 {
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			add {
-				this.拖动结束Event += value;
-			}
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove {
-				this.拖动结束Event -= value;
-			}
-		}
+		public event 滑块按钮.拖动结束EventHandler 拖动结束;
 
-		public event 滑块按钮.拖动EventHandler 拖动 {
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			add {
-				this.拖动Event += value;
-			}
-			[MethodImpl(MethodImplOptions.Synchronized)]
-			remove {
-				this.拖动Event -= value;
-			}
-		}
+		public event 滑块按钮.拖动EventHandler 拖动;
 
 		public enum HorzOrVert {
 			垂直,
