@@ -15,7 +15,7 @@ namespace 按钮背景图函数库
 		
 		public static void FlipV(ref Bitmap bmp)
 		{
-			if( !Information.IsNothing(bmp) ) {
+			if( bmp != null ) {
 				// Rotating 180 and then flipping X equals a plain vertical flip. Each flip works on a
 				// copy: libgdiplus ignores RotateFlip on a bitmap that a Graphics has drawn on.
 				bmp = (Bitmap)bmp.Clone();
@@ -25,7 +25,7 @@ namespace 按钮背景图函数库
 		
 		public static void FlipH(ref Bitmap bmp)
 		{
-			if( !Information.IsNothing(bmp) ) {
+			if( bmp != null ) {
 				bmp = (Bitmap)bmp.Clone();
 				bmp.RotateFlip(RotateFlipType.RotateNoneFlipX);
 			}
@@ -33,7 +33,7 @@ namespace 按钮背景图函数库
 		
 		public static void Flip90(ref Bitmap bmp)
 		{
-			if( !Information.IsNothing(bmp) ) {
+			if( bmp != null ) {
 				bmp = (Bitmap)bmp.Clone();
 				bmp.RotateFlip(RotateFlipType.Rotate90FlipNone);
 			}
