@@ -241,7 +241,7 @@ namespace DrawBorderOfControl
 			checked
 			{
 				Point[] p = new Point[arrLeg + 1];
-				for (int i = 0, loopTo = arrLeg; i <= loopTo; i++)
+				for (int i = 0; i <= arrLeg; i++)
 				{
 					Point pp = P[i];
 					int rx = pp.X;
